@@ -1,0 +1,53 @@
+Partial Class ComponentTestForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lbSystemSetup As Label
+    Friend WithEvents lbContrast As Label
+    Friend WithEvents btSystemAutoset As Button
+    Friend WithEvents tlyDeviceInfo As TableLayoutPanel
+    Friend WithEvents lbDeviceInfo As Label
+    Friend WithEvents lbSoftwareV As Label
+    Friend WithEvents lbHardwareV As Label
+    Friend WithEvents tlySelfCalibration As TableLayoutPanel
+    Friend WithEvents lbSelfCalibration As Label
+    Friend WithEvents cbTimeout As ComboBox
+    Friend WithEvents cbDisplayMode As ComboBox
+    Friend WithEvents cbContrast As ComboBox
+    Friend WithEvents cbSound As ComboBox
+    Friend WithEvents cbDataFilter As ComboBox
+    Friend WithEvents cbMIDmode As ComboBox
+    Friend WithEvents cbMeasurementType As ComboBox
+    Friend WithEvents cbCUnit As ComboBox
+    Friend WithEvents cbLUnit As ComboBox
+    Friend WithEvents cbRUnit As ComboBox
+    Friend WithEvents cbTolerance As ComboBox
+    Friend WithEvents cbPhaseAngle As ComboBox
+    Friend WithEvents cbContinuityThreshold As ComboBox
+    Friend WithEvents cbVoltage As ComboBox
+    Friend WithEvents cbFreq As ComboBox
+    Friend WithEvents cbPrimary As ComboBox
+    Friend WithEvents cbSecondary As ComboBox
+    Friend WithEvents tlyOthers As TableLayoutPanel
+    Friend WithEvents cbSpeed As ComboBox
+    Friend WithEvents lbMeasureSpeed As Label
+    Friend WithEvents btExport As Button
+    Friend WithEvents btClear As Button
+    Friend WithEvents btStartLogging As Button
+    Friend WithEvents lbCompDesignator As Label
+    Friend WithEvents txbCompDesignator As TextBox
+    Friend WithEvents cbLoggingMode As ComboBox
+    Friend WithEvents readTimer As System.Windows.Forms.Timer
+    Friend WithEvents lbCircuit As Label
+    Friend WithEvents cbCircuit As ComboBox
+    Friend WithEvents measureTimer As System.Windows.Forms.Timer
+    Friend WithEvents lbGUI As Label
+    Friend WithEvents lbGUIVersion As Label
+    Friend WithEvents lbInfo As Label
+    Friend WithEvents picConfig As PictureBox
+    Friend WithEvents btDisplayOnOff As Button
+    Friend WithEvents tlyMIConfig As TableLayoutPanel
+    Friend WithEvents lbMIMeasureSetup As Label
+    Friend WithEvents tylMIMeasureSetup As TableLayoutPanel
+    Friend WithEvents ButtonImportMIConfigs As Button
+    Friend WithEvents Label1 As Label
+End Class
