@@ -270,7 +270,7 @@ RestartTEST:
                 ' request ends the run.
                 If (pauseMITestFlag) Then
                     Do
-                        If (fGraphicInterface.isStopTest() = True) Then
+                        If (fGraphicInterface.isStopTest = True) Then
                             fGraphicInterface.isStopTest = False
                             fGraphicInterface.TestResultsMsg("Abort MI test")
                             pauseMITestFlag = False
@@ -281,7 +281,7 @@ RestartTEST:
                     Loop While pauseMITestFlag = True
                 End If
 
-                If (fGraphicInterface.isStopTest() = True) Then
+                If (fGraphicInterface.isStopTest = True) Then
                     fGraphicInterface.isStopTest = False
                     fGraphicInterface.TestResultsMsg("Abort MI test")
                     pauseMITestFlag = False

@@ -542,7 +542,7 @@ Public Class frmGraphicInterface
             DrawRect(picPcbIm.Image, p.compRect, Color.FromArgb(255, 100, 0, 254), Color.FromArgb(255, 100, 0, 254))
             picPcbIm.Refresh()
             ' The main form is told that a component outline is ready to be saved.
-            frmLCR_DBG.MID_ToSaveComponent(True)
+            ComponentTestForm.MID_ToSaveComponent(True)
         Catch ex As Exception
         End Try
 
@@ -608,9 +608,9 @@ Public Class frmGraphicInterface
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        frmLCR_DBG.WindowState = FormWindowState.Normal
-        frmLCR_DBG.Focus()
-        frmLCR_DBG.Select()
+        ComponentTestForm.WindowState = FormWindowState.Normal
+        ComponentTestForm.Focus()
+        ComponentTestForm.Select()
     End Sub
 
     Private Sub btZoomIn_Click(sender As Object, e As EventArgs) Handles btZoomIn.Click
@@ -793,11 +793,11 @@ Public Class frmGraphicInterface
     Private Sub btTest_Click(sender As Object, e As EventArgs) Handles btTest.Click
         btPauseTest.Text = "Pause MI Test"
         ' Pause is cleared before the stop flag is raised.
-        frmLCR_DBG.pauseMITest(False)
+        ComponentTestForm.pauseMITest(False)
         isStopTest = True
-        frmLCR_DBG.WindowState = FormWindowState.Normal
-        frmLCR_DBG.Focus()
-        frmLCR_DBG.Select()
+        ComponentTestForm.WindowState = FormWindowState.Normal
+        ComponentTestForm.Focus()
+        ComponentTestForm.Select()
     End Sub
 
     Public Sub setPauseButton(v As Boolean)
@@ -813,10 +813,10 @@ Public Class frmGraphicInterface
         ' strings.
         If btPauseTest.Text = "Pause MI Test" Then
             btPauseTest.Text = "Resume MI Test"
-            frmLCR_DBG.pauseMITest(True)
+            ComponentTestForm.pauseMITest(True)
         Else
             btPauseTest.Text = "Pause MI Test"
-            frmLCR_DBG.pauseMITest(False)
+            ComponentTestForm.pauseMITest(False)
         End If
     End Sub
 
