@@ -1,3 +1,4 @@
+' Job 1: start and connect.
 Public Class StartTests
     <Test>
     Public Sub MainWindowConnectsAndFillsTheVersion()
@@ -7,6 +8,11 @@ Public Class StartTests
             Assert.AreEqual("Software version: 1.21", form.lbSoftwareV.Text)
             StringAssert.StartsWith("Device Model: ", form.lbDeviceModel.Text)
             Assert.AreEqual(2, form.cbContrast.SelectedIndex)
+            Assert.IsNull(Meter.Field(form, "GUI_Message_p"))
+
+            Meter.Put(Nothing)
+            Meter.Tick(form.measureTimer)
+            Assert.AreEqual("WAITING FOR CONNECTION", Meter.Field(form, "GUI_Message_p"))
         Finally
             Meter.CloseMain()
         End Try
