@@ -564,7 +564,7 @@ Partial Public Class ComponentTestForm
             firstComponentToTest = mIcomponentIndex
             displaySelectedComponentRef()
 
-            ComponentGridView.Rows.Remove(ComponentGridView.Rows(mIcomponentIndex))
+            m_mid_dataTable.Rows.RemoveAt(mIcomponentIndex)
             If mIcomponentIndex > 0 Then mIcomponentIndex -= 1
             If ComponentGridView.Rows.Count = 0 Then
                 mIcomponentIndex = -1

@@ -6,6 +6,14 @@ Public Module Meter
     Public ReadOnly ProbesFile As String = Path.Combine(Path.GetTempPath(), "lcr-tests-probes.txt")
     Const ANY As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
+    ' The program keeps its working profile under C:\LCR_DATA: here the folder C:/LCR_DATA in the
+    ' directory it runs in, laid out as the README's start command does.
+    Public Sub WorkIn(folder As String)
+        Directory.CreateDirectory(Path.Combine(folder, "C:", "LCR_DATA"))
+        Directory.SetCurrentDirectory(folder)
+        Process.Start("ln", "-sfn C:/LCR_DATA/CurrentProfile.prf 'C:\LCR_DATA\CurrentProfile.prf'").WaitForExit()
+    End Sub
+
     Public Sub Put(part As String)
         Environment.SetEnvironmentVariable("LCR_PROBES", ProbesFile)
         If part Is Nothing Then
@@ -18,6 +26,7 @@ Public Module Meter
     ' Opens the main window with part on the probes and lets the meter connect.
     Public Function OpenMain(part As String) As ComponentTestForm
         Put(part)
+        WorkIn(Path.Combine(Path.GetTempPath(), "lcr-tests"))
         Dialogs.Watch()
         Dim form As ComponentTestForm = LCR_PC_IF.My.MyProject.Forms.ComponentTestForm
         form.Show()
