@@ -211,7 +211,9 @@ Partial Public Class ComponentTestForm
                 Dim Binformatt As New BinaryFormatter
                 m_mid_dataTable = CType(Binformatt.Deserialize(Stream), DataTable)
                 Stream.Close()
+                ComponentGridView.AutoGenerateColumns = True
                 ComponentGridView.DataSource = m_mid_dataTable
+                ComponentGridView.AutoGenerateColumns = False
                 If ComponentGridView.Rows.Count > 0 Then
                     mIcomponentIndex = 0
                     ComponentGridView.Rows(mIcomponentIndex).Selected = True

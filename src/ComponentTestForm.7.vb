@@ -344,7 +344,9 @@ Partial Public Class ComponentTestForm
                     lbStatus.Text = nameArray(nameArray.Length - 1)
                     m_mid_dataTable = DirectCast(deserializer.Deserialize(fileStream), DataTable)
                     fileStream.Close()
+                    ComponentGridView.AutoGenerateColumns = True
                     ComponentGridView.DataSource = m_mid_dataTable
+                    ComponentGridView.AutoGenerateColumns = False
                     ' now try to load the pcb immage file
                     Dim pcbFile As String
                     pcbFile = fileBrowser.FileName.Replace(".prf", ".jpg")

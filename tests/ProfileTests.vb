@@ -82,7 +82,7 @@ Public Class ProfileTests
         Dialogs.Answer(profile)
         form.ButtonImportMIConfigs.PerformClick()
         table = CType(form.ComponentGridView.DataSource, DataTable)
-        Assert.AreEqual(2, table.Rows.Count)
+        Assert.AreEqual(2, form.ComponentGridView.Rows.Count)
         Assert.AreEqual("C1", table.Rows(1)(1))
         StringAssert.EndsWith("board.prf", form.lbStatus.Text)
     End Sub
@@ -117,7 +117,7 @@ Public Class ProfileTests
         Assert.AreEqual(4800.0F, table.Rows(0)(10))
         Assert.AreEqual("20.0000%", table.Rows(1)(14))
         Assert.IsFalse(IsDBNull(table.Rows(1)(15)))
-        Assert.IsTrue(Dialogs.Messages.Exists(Function(m) m.StartsWith("To save test results press EXPORT")), String.Join("|", Dialogs.Messages))
+        Assert.IsTrue(Dialogs.Messages.Exists(Function(m) m.StartsWith("To save test results press EXPORT")))
 
         Dim csv As String = Path.Combine(folder, "results.csv")
         Dialogs.Answer(csv)
@@ -128,7 +128,8 @@ Public Class ProfileTests
 
         form.btClearTestResults.PerformClick()
         table = CType(form.ComponentGridView.DataSource, DataTable)
-        Assert.IsTrue(IsDBNull(table.Rows(0)(0)), "cleared")
+        Assert.IsTrue(IsDBNull(table.Rows(0)(0)))
+        Assert.AreEqual(2, form.ComponentGridView.Rows.Count)
     End Sub
 
     <Test>
