@@ -119,7 +119,8 @@ Public Module Dialogs
                 Messages.Add(CStr(Field(form, "msgbox_text")))
                 Dim result As DialogResult = DialogResult.OK
                 If answers.Count > 0 AndAlso TypeOf answers.Peek() Is DialogResult Then result = CType(answers.Dequeue(), DialogResult)
-                form.DialogResult = result
+                Dim buttons() As Button = CType(Field(form, "buttons"), Button())
+                buttons.First(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = result.ToString()).PerformClick()
             ElseIf form.GetType().Name = "DialogForm" AndAlso form.Visible Then
                 Dim path As String = If(answers.Count > 0, TryCast(answers.Dequeue(), String), Nothing)
                 If path Is Nothing Then
