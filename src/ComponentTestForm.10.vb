@@ -37,8 +37,9 @@ Partial Public Class ComponentTestForm
         Dim diode_case As Byte              ' Diode case
         Dim CircSymb As String = ""         ' circuit mode symbol "S" or "P"
 
+        Dim a As Graphics = Nothing
         Try
-            Dim a = picBox.CreateGraphics()
+            a = picBox.CreateGraphics()
 
             ' The pass/fail colour is held by counting calls. A result sets the count to 4, so the
             ' coloured background lasts four more calls before falling back to idle.
@@ -630,6 +631,9 @@ Partial Public Class ComponentTestForm
             End If
         Catch ex As Exception
 
+        Finally
+            ' Disposing the graphics puts what was drawn on the screen at once.
+            If a IsNot Nothing Then a.Dispose()
         End Try
     End Sub
 
