@@ -81,11 +81,11 @@ Public Class LoggingTests
 
     <Test>
     Public Sub SortingAndContinuityLogToTheSortTable()
-        form.TabControlSettings.SelectedIndex = 1
+        Meter.ShowTab(form, 1)
         form.txbInputR.Text = "4.7"
         form.cbRUnit.SelectedIndex = 2
         form.cbMeasurementType.SelectedIndex = 4
-        form.TabControlSettings.SelectedIndex = 0
+        Meter.ShowTab(form, 0)
         form.btStartLogging.PerformClick()
         Log("R 4.7k")
         Dim table As DataTable = CType(form.ComponentGridView.DataSource, DataTable)

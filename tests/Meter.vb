@@ -35,6 +35,12 @@ Public Module Meter
         Return form
     End Function
 
+    ' Clicks a tab of the Settings panel: the main window acts on the tab when the mouse comes up.
+    Public Sub ShowTab(form As ComponentTestForm, index As Integer)
+        form.TabControlSettings.SelectedIndex = index
+        Raise(form.TabControlSettings, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+    End Sub
+
     Public Sub CloseMain()
         LCR_PC_IF.My.MyProject.Forms.ComponentTestForm.Close()
         LCR_PC_IF.My.MyProject.Forms.frmMyMessage.Hide()

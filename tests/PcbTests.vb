@@ -16,8 +16,7 @@ Public Class PcbTests
             board.Save(photo, ImageFormat.Jpeg)
         End Using
         form = Meter.OpenMain("R 4.7k")
-        form.TabControlSettings.SelectedIndex = 3
-        Meter.Raise(form.TabControlSettings, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+        Meter.ShowTab(form, 3)
         Dialogs.Answer(DialogResult.Yes, photo)
         form.btNewProfile.PerformClick()
         pcb = CType(Meter.Field(form, "fGraphicInterface"), frmGraphicInterface)

@@ -7,8 +7,7 @@ Public Class ProfileTests
     Public Sub Open()
         Directory.CreateDirectory(folder)
         form = Meter.OpenMain("R 4.7k")
-        form.TabControlSettings.SelectedIndex = 3
-        Meter.Raise(form.TabControlSettings, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+        Meter.ShowTab(form, 3)
     End Sub
 
     <TearDown>

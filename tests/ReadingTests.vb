@@ -5,8 +5,7 @@ Public Class ReadingTests
     <SetUp>
     Public Sub Open()
         form = Meter.OpenMain("R 4.7k")
-        form.TabControlSettings.SelectedIndex = 1
-        Application.DoEvents()
+        Meter.ShowTab(form, 1)
     End Sub
 
     <TearDown>
@@ -71,7 +70,7 @@ Public Class ReadingTests
         Assert.Greater(forward(1), 0)
         Dim reverse() As Integer = Diode("D -0.65")
         Assert.Less(reverse(0), reverse(2), "ANODE above CATHODE")
-        form.TabControlSettings.SelectedIndex = 2
+        Meter.ShowTab(form, 2)
         form.cbDisplayMode.SelectedIndex = 1
         Assert.AreEqual(forward, Diode("D -0.65"), "Left Hand swaps the labels")
         form.cbDisplayMode.SelectedIndex = 0

@@ -5,8 +5,7 @@ Public Class SystemTests
     <SetUp>
     Public Sub Open()
         form = Meter.OpenMain("R 4.7k")
-        form.TabControlSettings.SelectedIndex = 2
-        Application.DoEvents()
+        Meter.ShowTab(form, 2)
     End Sub
 
     <TearDown>
@@ -40,7 +39,7 @@ Public Class SystemTests
         Assert.AreEqual(0, form.cbSound.SelectedIndex)
         Assert.AreEqual(1, Meter.Lcr(form).ReadInfoDispMode())
 
-        form.TabControlSettings.SelectedIndex = 2
+        Meter.ShowTab(form, 2)
         form.btSystemAutoset.PerformClick()
         Assert.AreEqual(0, form.cbDisplayMode.SelectedIndex)
         Assert.AreEqual(2, form.cbContrast.SelectedIndex)
