@@ -115,7 +115,7 @@ Partial Public Class ComponentTestForm
             ' Settings hold combo indices, so reordering combo items changes what a stored value
             ' means. An out-of-range index throws and falls into the catch.
             cbContrast.SelectedIndex = My.Settings.LCR_SysInfo_Contrast
-            _lcrInterface.SYSInfo_SetDisplayContrast(CUInt(cbContrast.SelectedIndex))
+            _lcrInterface.SYSInfo_SetDisplayContrast(CUInt(2 + cbContrast.SelectedIndex))
             cbSound.SelectedIndex = My.Settings.LCR_SysInfo_Sound
             _lcrInterface.SYSInfo_SetSound(CUInt(cbSound.SelectedIndex))
             cbDisplayMode.SelectedIndex = My.Settings.LCR_SysInfo_Lhand

@@ -435,7 +435,7 @@ Partial Public Class ComponentTestForm
         Try
             Dim fileSave As New System.Windows.Forms.SaveFileDialog
             fileSave.Title = "Save to excel files"
-            fileSave.Filter = "Excel compartible files|CSV Files|(*.csv)|*.csv"
+            fileSave.Filter = "Excel compatible files|*.csv"
             fileSave.FilterIndex = 1
 
 
@@ -464,9 +464,8 @@ Partial Public Class ComponentTestForm
                 Else
                     export_dataTable = m_sort_dataTable.Copy
                     export_dataTable.Columns(5).ColumnName = "R(oHm)"
-                    export_dataTable.Columns(8).ColumnName = "Z(oHm)"
-                    export_dataTable.Columns(9).ColumnName = "Rs(oHm)"
-                    export_dataTable.Columns(10).ColumnName = "Rp(oHm)"
+                    export_dataTable.Columns(8).ColumnName = "Rs(oHm)"
+                    export_dataTable.Columns(9).ColumnName = "Rp(oHm)"
                 End If
                 DataTable2CSV(export_dataTable, fileSave.FileName)
             Else

@@ -563,11 +563,11 @@ Partial Public Class ComponentTestForm
                 Exit Sub
             End If
 
-            firstComponentToTest = mIcomponentIndex
             displaySelectedComponentRef()
 
             m_mid_dataTable.Rows.RemoveAt(mIcomponentIndex)
             If mIcomponentIndex > 0 Then mIcomponentIndex -= 1
+            firstComponentToTest = mIcomponentIndex
             If ComponentGridView.Rows.Count = 0 Then
                 mIcomponentIndex = -1
                 btSaveProfile.Enabled = False

@@ -392,6 +392,7 @@ WAIT_FOR_COMPONENT_REMOVAL:
             If cbMIPrimary.SelectedIndex < 2 Then trueval /= 10.0
 
             System.Threading.Thread.Sleep(200)
+            Application.DoEvents()
 
 
             If mcidTestFlag = False Then

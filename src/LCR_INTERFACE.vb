@@ -201,8 +201,12 @@ Public Class LCR_INTERFACE
         End If
         If (measurementType = 1) Then
             esr = m_primary_value / 1000.0
+            value = m_primary_value
+            unit = "mOhm"
         ElseIf (measurementType = 2) Then
             dcr = m_primary_value / 1000.0
+            value = m_primary_value
+            unit = "mOhm"
         ElseIf (m_primary_type = 1) Then
             r = m_primary_value / 1000.0
             value = m_primary_value

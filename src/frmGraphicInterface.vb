@@ -387,7 +387,7 @@ Public Class frmGraphicInterface
 
     Public Sub LoadPCBImmageTemplate(pcbImFile As String)
         Try
-            tmpImg = Image.FromFile(pcbImFile)
+            tmpImg = New Bitmap(Image.FromFile(pcbImFile))
             backupImg = tmpImg.Clone
             picPcbIm.Image = tmpImg.Clone
             picPcbIm.Size = tmpImg.Size

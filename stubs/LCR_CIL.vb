@@ -285,6 +285,7 @@ Namespace Global.LCR_CIL
             If type = 1 Then
                 primaryType = 1
                 primary = re * 1000
+                secondary = theta
             ElseIf type = 2 Or type = 6 Then
                 primaryType = 1
                 Dim dc As Double? = DcResistance(p)

@@ -91,11 +91,17 @@ Public Class LoggingTests
         Dim table As DataTable = CType(form.ComponentGridView.DataSource, DataTable)
         Assert.IsTrue(table.Columns.Contains("Pass/Fail"))
         Assert.AreEqual("PASS", table.Rows(0)("Pass/Fail"))
+        form.btStartLogging.PerformClick()
+        Dim csv As String = Path.Combine(Path.GetTempPath(), "lcr-tests-sort-" & Guid.NewGuid().ToString("N") & ".csv")
+        Dialogs.Answer(csv)
+        form.btExport.PerformClick()
+        StringAssert.StartsWith("Time,Designator,Mode,Freq,Circuit Mode,R(oHm),L(uH),C(nF),Rs(oHm),Rp(oHm),D,", File.ReadAllLines(csv)(0))
+        File.Delete(csv)
     End Sub
 
     <Test>
     Public Sub ExportWritesTheShownTableWithRenamedUnits()
-        Dim csv As String = Path.Combine(Path.GetTempPath(), "lcr-tests-export-" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim csv As String = Path.Combine(Path.GetTempPath(), "lcr-tests-export-" & Guid.NewGuid().ToString("N"))
         Dialogs.Answer()
         form.btStartLogging.PerformClick()
         form.btStartLogging.PerformClick()
@@ -109,6 +115,7 @@ Public Class LoggingTests
         form.btStartLogging.PerformClick()
         Dialogs.Answer(csv)
         form.btExport.PerformClick()
+        csv &= ".csv"
         Dim lines() As String = File.ReadAllLines(csv)
         File.Delete(csv)
         Assert.AreEqual(3, lines.Length)

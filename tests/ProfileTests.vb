@@ -69,6 +69,7 @@ Public Class ProfileTests
         Dialogs.Answer()
         form.btDeleteItem.PerformClick()
         Assert.AreEqual(2, table.Rows.Count)
+        Assert.AreEqual(1, Meter.Field(form, "firstComponentToTest"), "Test All starts at the row left selected")
 
         Dim profile As String = Path.Combine(folder, "board.prf")
         Dialogs.Answer(profile)

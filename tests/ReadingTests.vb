@@ -49,8 +49,10 @@ Public Class ReadingTests
     Public Sub EsrAndDcrReadTheSeriesAndTheDirectResistance()
         form.cbMeasurementType.SelectedIndex = 1
         Assert.AreEqual("200 mOhm", Measure("C 100n 0.2"))
+        Assert.AreEqual(-90.0, Meter.Field(Meter.Lcr(form), "m_secondary_value"), 0.1, "θ beside the ESR")
         form.cbMeasurementType.SelectedIndex = 2
         Assert.AreEqual("50 mOhm", Measure("L 10u 0.05"))
+        Assert.AreEqual("50 mOhm", Meter.Reading(form, 2), "the DCR as logging reads it")
         Assert.AreEqual("1E+11 mOhm", Measure("C 100n 0.2"))
     End Sub
 

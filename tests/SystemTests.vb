@@ -36,6 +36,8 @@ Public Class SystemTests
         form = Meter.OpenMain("R 4.7k")
         Assert.AreEqual(1, form.cbDisplayMode.SelectedIndex)
         Assert.AreEqual(5, form.cbContrast.SelectedIndex)
+        Meter.Lcr(form).SYSInfo_GetDisplayContrast(info)
+        Assert.AreEqual(7UI, info, "the stored contrast goes to the meter")
         Assert.AreEqual(0, form.cbSound.SelectedIndex)
         Assert.AreEqual(1, Meter.Lcr(form).ReadInfoDispMode())
 
