@@ -29,7 +29,7 @@ Partial Class frmMyMessage
         '
         'lbPrompt
         '
-        Me.lbPrompt.AutoSize = True
+        Me.lbPrompt.AutoSize = False
         Me.lbPrompt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lbPrompt.Font = New System.Drawing.Font("Microsoft Sans Serif", 19.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbPrompt.ForeColor = System.Drawing.Color.Red
