@@ -207,10 +207,12 @@ Partial Public Class ComponentTestForm
         GUI_PassValue = "" 'After each test reset test results
         Try
             If (File.Exists(currentProfileFileName)) Then
-                Dim Stream = File.OpenRead(currentProfileFileName)
-                Dim Binformatt As New BinaryFormatter
-                m_mid_dataTable = CType(Binformatt.Deserialize(Stream), DataTable)
-                Stream.Close()
+                Using Stream = File.OpenRead(currentProfileFileName)
+                    Dim Binformatt As New BinaryFormatter
+                    Binformatt.Binder = New ProfileBinder()
+                    m_mid_dataTable = CType(Binformatt.Deserialize(Stream), DataTable)
+                    Stream.Close()
+                End Using
                 ComponentGridView.AutoGenerateColumns = True
                 ComponentGridView.DataSource = m_mid_dataTable
                 ComponentGridView.AutoGenerateColumns = False
@@ -248,6 +250,7 @@ Partial Public Class ComponentTestForm
             mIcomponentIndex = 0
             firstComponentToTest = mIcomponentIndex
         Catch ex As Exception
+            MyMsg(ex.Message)
         End Try
     End Sub
 

@@ -364,7 +364,8 @@ Partial Public Class ComponentTestForm
 
     ''' <summary>
     ''' The separator goes before every field except the first. StringBuilder.Append writes DBNull
-    ''' as an empty string, so null cells become empty fields.
+    ''' as an empty string, so null cells become empty fields. A cell holding the separator, a quote
+    ''' or a line break is written in quotes, its quotes doubled.
     ''' </summary>
     Sub DataTable2CSV(ByVal table As DataTable, ByVal filename As String, ByVal sepChar As String)
         Dim writer As System.IO.StreamWriter = Nothing
@@ -386,7 +387,11 @@ Partial Public Class ComponentTestForm
                 builder = New System.Text.StringBuilder
 
                 For Each col As DataColumn In table.Columns
-                    builder.Append(sep).Append(row(col.ColumnName))
+                    Dim cell As String = row(col.ColumnName).ToString()
+                    If cell.Contains(sepChar) Or cell.Contains(ControlChars.Quote) Or cell.Contains(vbCr) Or cell.Contains(vbLf) Then
+                        cell = ControlChars.Quote & cell.Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote
+                    End If
+                    builder.Append(sep).Append(cell)
                     sep = sepChar
                 Next
                 writer.WriteLine(builder.ToString())
@@ -476,9 +481,9 @@ Partial Public Class ComponentTestForm
         Catch ex As Exception
             MsgBox("Fail to save data")
             MyMsg(ex.Message)
+            Exit Sub
         End Try
-        ' Reached after both a successful and a failed save, so the tables are cleared either way.
-        ' Only Cancel skips it.
+        ' Reached only after a successful save: Cancel and a failed save keep the tables.
         bClear()
 
     End Sub

@@ -480,20 +480,23 @@ Partial Public Class ComponentTestForm
     Private Sub cbPrimary_SelectedIndexChanged(sender As Object, e As EventArgs) _
         Handles cbPrimary.SelectedIndexChanged
         If STARTED = True Then
-            ' Unlike the other setup handlers, the primary type is sent before WaitTimerBusy and
-            ' outside any Try.
-            Dim i As UInteger = cbPrimary.SelectedIndex
-            _lcrInterface.MSMSetup_SetPrimaryType(i)
-            WaitTimerBusy()
+            Try
+                ' Unlike the other setup handlers, the primary type is sent before WaitTimerBusy.
+                Dim i As UInteger = cbPrimary.SelectedIndex
+                _lcrInterface.MSMSetup_SetPrimaryType(i)
+                WaitTimerBusy()
 
-            ' In sorting mode every primary change resets the tolerance to index 1, on the meter
-            ' and in the combo. The combo assignment can raise cbTolerance's handler and send the
-            ' tolerance again.
-            If cbMeasurementType.SelectedIndex = 4 Then
-                _lcrInterface.MSMSetup_SetTolerance(1)
-                cbTolerance.SelectedIndex = 1
-            End If
-            isUpdateLCR = True
+                ' In sorting mode every primary change resets the tolerance to index 1, on the
+                ' meter and in the combo. The combo assignment can raise cbTolerance's handler and
+                ' send the tolerance again.
+                If cbMeasurementType.SelectedIndex = 4 Then
+                    _lcrInterface.MSMSetup_SetTolerance(1)
+                    cbTolerance.SelectedIndex = 1
+                End If
+                isUpdateLCR = True
+            Catch ex As Exception
+                MyMsg(ex.Message)
+            End Try
         End If
     End Sub
 
@@ -640,7 +643,7 @@ Partial Public Class ComponentTestForm
                 _lcrInterface.SetSortValue(2, m_ref_value)
             End If
 
-            lbCurrentValue.Text = ComponentValueToString(m_ref_value, 0, 1, False)
+            lbCurrentValue.Text = ComponentValueToString(m_ref_value, 0, cbPrimary.SelectedIndex, False)
         Catch ex As Exception
             MyMsg(ex.Message)
         End Try

@@ -302,13 +302,13 @@ Partial Public Class ComponentTestForm
     Private Sub ButtonImportMIConfigs_Click(sender As Object, e As EventArgs) Handles ButtonImportMIConfigs.Click
         ' import MI settings
 
-        mIcomponentIndex = 0
-        firstComponentToTest = mIcomponentIndex
         If creatingMidProfile Then
             If MessageBox.Show("Unsaved data from current profile will be lost", "Warning", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then
                 Return
             End If
         End If
+        mIcomponentIndex = 0
+        firstComponentToTest = mIcomponentIndex
         creatingMidProfile = False
 
         GUI_PassValue = ""
@@ -337,13 +337,15 @@ Partial Public Class ComponentTestForm
             If fileBrowser.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 If File.Exists(fileBrowser.FileName) Then
                     currentProfileFileName = fileBrowser.FileName
-                    Dim fileStream As Stream = File.OpenRead(fileBrowser.FileName)
-                    Dim deserializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                    Dim nameArray() As String
-                    nameArray = fileBrowser.FileName.Split("\")
-                    lbStatus.Text = nameArray(nameArray.Length - 1)
-                    m_mid_dataTable = DirectCast(deserializer.Deserialize(fileStream), DataTable)
-                    fileStream.Close()
+                    Using fileStream As Stream = File.OpenRead(fileBrowser.FileName)
+                        Dim deserializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                        deserializer.Binder = New ProfileBinder()
+                        Dim nameArray() As String
+                        nameArray = fileBrowser.FileName.Split("\")
+                        lbStatus.Text = nameArray(nameArray.Length - 1)
+                        m_mid_dataTable = DirectCast(deserializer.Deserialize(fileStream), DataTable)
+                        fileStream.Close()
+                    End Using
                     ComponentGridView.AutoGenerateColumns = True
                     ComponentGridView.DataSource = m_mid_dataTable
                     ComponentGridView.AutoGenerateColumns = False
@@ -460,10 +462,11 @@ Partial Public Class ComponentTestForm
             fileBrowser.FilterIndex = 1
             If fileBrowser.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 currentProfileFileName = fileBrowser.FileName
-                Dim fileStream As Stream = File.Create(fileBrowser.FileName)
-                Dim serializer As BinaryFormatter = New BinaryFormatter
-                serializer.Serialize(fileStream, m_mid_dataTable)
-                fileStream.Close()
+                Using fileStream As Stream = File.Create(fileBrowser.FileName)
+                    Dim serializer As BinaryFormatter = New BinaryFormatter
+                    serializer.Serialize(fileStream, m_mid_dataTable)
+                    fileStream.Close()
+                End Using
                 ' also save pcb inmage if exists
                 Dim pcbFile As String
                 pcbFile = fileBrowser.FileName.Replace(".prf", ".jpg")
@@ -493,11 +496,12 @@ Partial Public Class ComponentTestForm
             If Not Directory.Exists(outputFolder) Then
                 Directory.CreateDirectory(outputFolder)
             End If
-            Dim fileStream As Stream = File.Create("C:\LCR_DATA\CurrentProfile.prf")
-            Dim serializer As BinaryFormatter = New BinaryFormatter
-            currentProfileFileName = "C:\LCR_DATA\CurrentProfile.prf"
-            serializer.Serialize(fileStream, m_mid_dataTable)
-            fileStream.Close()
+            Using fileStream As Stream = File.Create("C:\LCR_DATA\CurrentProfile.prf")
+                Dim serializer As BinaryFormatter = New BinaryFormatter
+                currentProfileFileName = "C:\LCR_DATA\CurrentProfile.prf"
+                serializer.Serialize(fileStream, m_mid_dataTable)
+                fileStream.Close()
+            End Using
         Catch ex As Exception
             MyMsg(ex.Message)
         End Try
@@ -511,10 +515,12 @@ Partial Public Class ComponentTestForm
             End If
             If File.Exists("C:\LCR_DATA\CurrentProfile.prf") Then
                 currentProfileFileName = "C:\LCR_DATA\CurrentProfile.prf"
-                Dim fileStream As Stream = File.OpenRead("C:\LCR_DATA\CurrentProfile.prf")
-                Dim deserializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                m_mid_dataTable = DirectCast(deserializer.Deserialize(fileStream), DataTable)
-                fileStream.Close()
+                Using fileStream As Stream = File.OpenRead("C:\LCR_DATA\CurrentProfile.prf")
+                    Dim deserializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                    deserializer.Binder = New ProfileBinder()
+                    m_mid_dataTable = DirectCast(deserializer.Deserialize(fileStream), DataTable)
+                    fileStream.Close()
+                End Using
                 ComponentGridView.DataSource = m_mid_dataTable
                 If ComponentGridView.Rows.Count > 0 Then
                     mIcomponentIndex = 0
@@ -543,6 +549,23 @@ Partial Public Class ComponentTestForm
             MyMsg(ex.Message)
         End Try
     End Sub
+
+    ' Only the types that make up a profile file (a DataTable) may be read back; anything else
+    ' throws.
+    Private Class ProfileBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+            Select Case typeName
+                Case GetType(DataTable).FullName
+                    Return GetType(DataTable)
+                Case GetType(Version).FullName
+                    Return GetType(Version)
+            End Select
+            Throw New System.Runtime.Serialization.SerializationException("Unexpected type in profile file: " & typeName)
+        End Function
+    End Class
+
     Private Sub btDeleteItem_Click(sender As Object, e As EventArgs) Handles btDeleteItem.Click
         ' if datalog profile is locedd then it can not be deleted
         If chbProfileLock.Checked Then

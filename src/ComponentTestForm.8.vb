@@ -12,6 +12,7 @@ Partial Public Class ComponentTestForm
             _resistance = Nothing
             _inductance = Nothing
             _capacitance = Nothing
+            _impedance = Nothing
 
             m_ref_designator = m_mid_dataTable.Rows(inx).Field(Of String)(1)
             m_ref_freq = m_mid_dataTable.Rows(inx).Field(Of String)(7)
@@ -52,7 +53,7 @@ Partial Public Class ComponentTestForm
                     ElseIf m_ref_mode = "C" Then
                         m_mid_dataTable.Rows(inx).SetField(4, _capacitance)
                     ElseIf m_ref_mode = "Z" Then
-                        m_mid_dataTable.Rows(inx).SetField(5, _capacitance)
+                        m_mid_dataTable.Rows(inx).SetField(5, _impedance)
                     End If
                 End If
             Else
@@ -130,7 +131,7 @@ Partial Public Class ComponentTestForm
             End If
             ' The "?" placeholder is added to the image only when a new row is about to be
             ' appended, matching the row AddBlankComponent creates.
-            If (useVisualProfile = True AndAlso mIcomponentIndex >= ComponentGridView.Rows.Count - 1) Then
+            If (useVisualProfile = True AndAlso mIcomponentIndex >= ComponentGridView.Rows.Count - 1 AndAlso chbProfileLock.Checked = False) Then
                 fGraphicInterface.AddReference("?")
                 fGraphicInterface.changeZoom(0)
             End If
@@ -510,13 +511,13 @@ Partial Public Class ComponentTestForm
 
     Private Sub btNewProfile_Click(sender As Object, e As EventArgs) Handles btNewProfile.Click
 
-        mIcomponentIndex = 0
-        firstComponentToTest = mIcomponentIndex
         If creatingMidProfile = True Then
             If (MessageBox.Show("Unsaved data from current profile will be lost", "Warning", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No) Then
                 Exit Sub
             End If
         End If
+        mIcomponentIndex = 0
+        firstComponentToTest = mIcomponentIndex
         creatingMidProfile = True
         btPcbImage.Enabled = False
         Dim dialogResult As DialogResult = MessageBox.Show("Create visual profile from PCB image?",
@@ -605,6 +606,8 @@ Partial Public Class ComponentTestForm
             cbMIPrimary.SelectedIndex = 0
 
         Catch ex As Exception
+            EnableTilmers(True)
+            MyMsg(ex.Message)
         End Try
 
         displaySelectedComponentRef()

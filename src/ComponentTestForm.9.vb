@@ -14,7 +14,7 @@ Partial Public Class ComponentTestForm
     ''' <summary>
     ''' Loops with GoTo over the rows, starting at firstComponentToTest. With testAllFlag it runs
     ''' through the last grid row; otherwise it stops after row indx. Any exception ends the run
-    ''' with no message.
+    ''' as an abort does and shows its message.
     ''' </summary>
     Private Sub MI_TestComponents(indx As Integer, testAllFlag As Boolean)
 
@@ -425,7 +425,10 @@ FINISH_TEST:
 
 
         Catch ex As Exception
-
+            frmMyMessage.Hide()
+            MI_ClearTableSelection()
+            fGraphicInterface.SetFormColor(0)
+            MyMsg(ex.Message)
         End Try
     End Sub
 

@@ -111,8 +111,13 @@ Public Class LoggingTests
         form.btClear.PerformClick()
         form.btStartLogging.PerformClick()
         Log("R 4.7k")
+        form.txbCompDesignator.Text = "L1, L2"
         Log("L 10u")
         form.btStartLogging.PerformClick()
+        Dialogs.Answer("/proc/lcr-tests.csv")
+        form.btExport.PerformClick()
+        Assert.Contains("Fail to save data", Dialogs.Messages)
+        Assert.AreEqual(2, Rows(), "a failed save keeps the rows")
         Dialogs.Answer(csv)
         form.btExport.PerformClick()
         csv &= ".csv"
@@ -121,7 +126,8 @@ Public Class LoggingTests
         Assert.AreEqual(3, lines.Length)
         StringAssert.StartsWith("Time,Designator,Mode,Freq,Circuit Mode,R(oHm),L(uH),C(nF),Z(oHm),Rs(oHm),Rp(oHm),D,Q,Thetta(deg.),ESR(oHm),DCR(oHm)", lines(0))
         Assert.AreEqual("4700", lines(1).Split(","c)(5))
-        Assert.AreEqual("10", lines(2).Split(","c)(6))
+        StringAssert.Contains(",""L1, L2"",", lines(2))
+        Assert.AreEqual("10", lines(2).Split(","c)(7))
         Assert.AreEqual(0, Rows())
     End Sub
 End Class
