@@ -300,8 +300,11 @@ Public Class LCR_INTERFACE
             ElseIf (m_primary_type = 1) Then
                 theta = m_secondary_value
             ElseIf (m_primary_type = 2) Then
-                ' Unlike GetLogValues, q takes the secondary value as it is, not its reciprocal.
-                q = m_secondary_value
+                ' As in GetLogValues, q is the reciprocal of the secondary value; zero leaves it
+                ' unassigned.
+                If (m_secondary_value <> 0.0) Then
+                    q = 1.0 / m_secondary_value
+                End If
                 If (m_circuit_mode = 1) Then
                     cm = "SERIES"
                 Else
@@ -919,7 +922,7 @@ Public Class LCR_INTERFACE
             End If
 
             ' Sixteen bytes are requested and only the second group of eight is kept as the reply.
-            FT_Read_Bytes(FT_Handle, txrxBuff(0), 16, byteCount)
+            FT_Status = FT_Read_Bytes(FT_Handle, txrxBuff(0), 16, byteCount)
             If FT_Status <> FT_OK Then
                 num_of_err += 1
                 Exit Try

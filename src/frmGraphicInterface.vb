@@ -74,18 +74,22 @@ Public Class frmGraphicInterface
                 p.scrollValue(i) = p.scrollValue(i + 1)
                 p.scrollSecondValue(i) = p.scrollSecondValue(i + 1)
                 p.zoomValue(i) = p.zoomValue(i + 1)
+                p.testStatus(i) = p.testStatus(i + 1)
             Next
         End If
         p.numOfComponents = p.numOfComponents - 1
-        ' The displayed index steps back by one when it is at or beyond the new count minus one,
-        ' and never goes below 0.
-        If p.compIndxToDisplay >= p.numOfComponents - 1 And p.compIndxToDisplay > 0 Then
+        ' The displayed index steps back by one when it is at or after the removed one, so it
+        ' stays on the same component, or goes to the one before the removed one as the grid
+        ' does, and never goes below 0.
+        If p.compIndxToDisplay >= iRemoved And p.compIndxToDisplay > 0 Then
             p.compIndxToDisplay = p.compIndxToDisplay - 1
         End If
         ' backupImg must already hold a photo from LoadPCBImmageTemplate. There is no Try here, so
         ' an exception reaches the caller.
+        Dim replaced() As Image = {tmpImg, picPcbIm.Image, picZoomOut.Image}
         tmpImg = backupImg.Clone()
         picPcbIm.Image = backupImg.Clone()
+        ReleaseImages(replaced)
         picPcbIm.Refresh()
         removeComponentReference = True
     End Function
@@ -236,9 +240,11 @@ Public Class frmGraphicInterface
     Public Sub drawComponentToDisplay()
         Try
             ' Every redraw starts from backupImg, so earlier overlays do not pile up on the photo.
+            Dim replaced() As Image = {tmpImg, picPcbIm.Image, picZoomOut.Image}
             tmpImg = backupImg.Clone()
             picPcbIm.Image = backupImg.Clone
             picZoomOut.Image = backupImg.Clone
+            ReleaseImages(replaced)
             If p.componentAreaRect(p.compIndxToDisplay) <> New Rectangle Then
                 DrawFilledRect(picPcbIm.Image, p.componentAreaRect(p.compIndxToDisplay), ORANGE_OPQ)
                 DrawReferencet(picPcbIm.Image, p.componentAreaRect(p.compIndxToDisplay), p.componentReference(p.compIndxToDisplay), Color.FromArgb(255, 255, 255, 255))
@@ -257,9 +263,11 @@ Public Class frmGraphicInterface
 
     Public Sub drawComponents()
         Try
+            Dim replaced() As Image = {tmpImg, picPcbIm.Image, picZoomOut.Image}
             tmpImg = backupImg.Clone()
             ' Only picPcbIm is reset from backupImg here. picZoomOut is drawn on as it stands.
             picPcbIm.Image = backupImg.Clone
+            ReleaseImages(replaced)
             If p.numOfComponents = 0 Then
                 Exit Sub
             End If
@@ -284,8 +292,10 @@ Public Class frmGraphicInterface
         Dim fillCol, sfillCol As Color
 
         Try
+            Dim replaced() As Image = {tmpImg, picPcbIm.Image, picZoomOut.Image}
             tmpImg = backupImg.Clone()
             picPcbIm.Image = backupImg.Clone
+            ReleaseImages(replaced)
             If p.numOfComponents = 0 Then
                 Exit Sub
             End If
@@ -330,9 +340,11 @@ Public Class frmGraphicInterface
         Dim sfillCol As Color = YELLOW_OPQ
         Dim p1 As Point
         Try
+            Dim replaced() As Image = {tmpImg, picPcbIm.Image, picZoomOut.Image}
             tmpImg = backupImg.Clone()
             picPcbIm.Image = backupImg.Clone
             picZoomOut.Image = backupImg.Clone
+            ReleaseImages(replaced)
             If p.numOfComponents = 0 Then
                 Exit Sub
             End If
@@ -387,11 +399,13 @@ Public Class frmGraphicInterface
 
     Public Sub LoadPCBImmageTemplate(pcbImFile As String)
         Try
+            Dim replaced() As Image = {tmpImg, backupImg, picPcbIm.Image, picZoomOut.Image}
             tmpImg = New Bitmap(Image.FromFile(pcbImFile))
             backupImg = tmpImg.Clone
             picPcbIm.Image = tmpImg.Clone
             picPcbIm.Size = tmpImg.Size
             picZoomOut.Image = tmpImg
+            ReleaseImages(replaced)
             p.picWidth = picPcbIm.Width
             p.picHeight = picPcbIm.Height
             p.compIndxToDisplay = 0
@@ -459,12 +473,17 @@ Public Class frmGraphicInterface
         Dim font As New Font("Calibri", 18, FontStyle.Bold)
         Dim g As Graphics = Graphics.FromImage(img)
         g.DrawString(ref, font, Brushes.White, New PointF((rect.X + 4), (rect.Y + 4)))
+        g.Dispose()
+        font.Dispose()
+        b.Dispose()
     End Sub
 
     Private Sub DrawFilledRect(img As Image, rect As Rectangle, col As Color)
         Dim pn As New SolidBrush(col)
         Dim g As Graphics = Graphics.FromImage(img)
         g.FillRectangle(pn, rect)
+        g.Dispose()
+        pn.Dispose()
     End Sub
 
     Private Sub DrawRect(img As Image, rect As Rectangle, col1 As Color, col2 As Color)
@@ -479,6 +498,8 @@ Public Class frmGraphicInterface
         rect.Width = rect.Width + 4
         rect.Height = rect.Height + 4
         g.DrawRectangle(pn, rect)
+        g.Dispose()
+        pn.Dispose()
     End Sub
 
 
@@ -496,6 +517,18 @@ Public Class frmGraphicInterface
         pn.Color = col2
         g.DrawLine(pn, 0, rectCenter.Y + 4, 4000, rectCenter.Y + 4)
         g.DrawLine(pn, rectCenter.X + 4, 0, rectCenter.X + 4, 4000)
+        g.Dispose()
+        pn.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Frees the photo copies that a redraw has replaced, keeping any that is still shown or kept.
+    ''' </summary>
+    Private Sub ReleaseImages(replaced() As Image)
+        For Each img As Image In replaced
+            If img IsNot Nothing AndAlso img IsNot tmpImg AndAlso img IsNot backupImg AndAlso
+                    img IsNot picPcbIm.Image AndAlso img IsNot picZoomOut.Image Then img.Dispose()
+        Next
     End Sub
 
     Private Sub picPcbIm_MouseClick(sender As Object, e As MouseEventArgs) Handles picPcbIm.MouseClick
@@ -517,9 +550,11 @@ Public Class frmGraphicInterface
                 Exit Sub
             End If
             mouseDown = True
+            Dim replaced() As Image = {tmpImg, picPcbIm.Image, picZoomOut.Image}
             tmpImg = backupImg.Clone()
             ' tmpImg itself is shown here, so the drag preview is drawn into tmpImg.
             picPcbIm.Image = tmpImg
+            ReleaseImages(replaced)
             ' mousePos comes from the last MouseMove and is already in image pixels.
             p.compRect = New Rectangle(mousePos.X, mousePos.Y, 1, 1)
             DrawFilledRect(picPcbIm.Image, p.compRect, Color.FromArgb(64, 200, 0, 255))
@@ -652,6 +687,10 @@ Public Class frmGraphicInterface
             ReDim p.scrollSecondValue(p.numOfComponents)
             ReDim p.zoomValue(p.numOfComponents)
             ReDim p.testStatus(p.numOfComponents)
+            ' Every zoom factor starts again at 1, as for a newly added component.
+            For i = 0 To p.numOfComponents
+                p.zoomValue(i) = 1
+            Next
             p.compIndxToDisplay = 0
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -659,25 +698,28 @@ Public Class frmGraphicInterface
     End Function
 
     Public Function saveTestPoints(fName As String) As Boolean
-        Dim writer As FileStream = File.Create(fName)
-        Dim formatter As New BinaryFormatter
-        ' The whole compTestPoints object is written, including test status and zoom values.
-        formatter.Serialize(writer, p)
-        writer.Close()
+        Using writer As FileStream = File.Create(fName)
+            Dim formatter As New BinaryFormatter
+            ' The whole compTestPoints object is written, including test status and zoom values.
+            formatter.Serialize(writer, p)
+            writer.Close()
+        End Using
+        saveTestPoints = True
     End Function
 
     Public Function loadTestPoints(fName As String) As Boolean
         Try
-            Dim reader As FileStream = File.OpenRead(fName)
-            Dim formatter As New BinaryFormatter
-            ' Only the listed type names are resolved, and the assembly name is ignored. Anything
-            ' else throws, and the throw becomes a False result.
-            formatter.Binder = New TestPointsBinder()
-            Dim data As compTestPoints = formatter.Deserialize(reader)
-            ' p is replaced only after a successful read, so a failed load keeps the current
-            ' components.
-            p = data
-            reader.Close()
+            Using reader As FileStream = File.OpenRead(fName)
+                Dim formatter As New BinaryFormatter
+                ' Only the listed type names are resolved, and the assembly name is ignored.
+                ' Anything else throws, and the throw becomes a False result.
+                formatter.Binder = New TestPointsBinder()
+                Dim data As compTestPoints = formatter.Deserialize(reader)
+                ' p is replaced only after a successful read, so a failed load keeps the current
+                ' components.
+                p = data
+                reader.Close()
+            End Using
             loadTestPoints = True
         Catch ex As Exception
             loadTestPoints = False
@@ -732,8 +774,9 @@ Public Class frmGraphicInterface
     End Sub
 
     Private Sub frmGraphicInterface_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        ' Every close request is cancelled, so the form stays alive and keeps its components.
-        e.Cancel = True
+        ' A close by the user is cancelled, so the form stays alive and keeps its components; an
+        ' application exit or shutdown goes ahead.
+        If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True
     End Sub
 
     Private Sub panPboxHoldedr_Paint(sender As Object, e As PaintEventArgs) Handles panPboxHoldedr.Paint
@@ -746,12 +789,15 @@ Public Class frmGraphicInterface
             ' Text drawn through CreateGraphics is not kept. It disappears whenever picLCR
             ' repaints.
             myGraph = picLCR.CreateGraphics()
-            myGraph.Clear(Color.DimGray)
-            myGraph.DrawString(s1, New Font("Calibri", 10, FontStyle.Bold), Brushes.LightCyan, New PointF(6, 1))
-            myGraph.DrawString(s2, New Font("Calibri", 22, FontStyle.Bold), Brushes.LightCyan, New PointF(2, 10))
-            myGraph.DrawString(s3, New Font("Calibri", 10, FontStyle.Bold), Brushes.LightCyan, New PointF(6, 46))
-            myGraph.DrawString(s4, New Font("Calibri", 10, FontStyle.Bold), Brushes.LightCyan, New PointF(6, 62))
-            myGraph.DrawString(s5, New Font("Calibri", 10, FontStyle.Bold), Brushes.LightCyan, New PointF(26, 30))
+            Using small As New Font("Calibri", 10, FontStyle.Bold), large As New Font("Calibri", 22, FontStyle.Bold)
+                myGraph.Clear(Color.DimGray)
+                myGraph.DrawString(s1, small, Brushes.LightCyan, New PointF(6, 1))
+                myGraph.DrawString(s2, large, Brushes.LightCyan, New PointF(2, 10))
+                myGraph.DrawString(s3, small, Brushes.LightCyan, New PointF(6, 46))
+                myGraph.DrawString(s4, small, Brushes.LightCyan, New PointF(6, 62))
+                myGraph.DrawString(s5, small, Brushes.LightCyan, New PointF(26, 30))
+            End Using
+            myGraph.Dispose()
         Catch ex As Exception
         End Try
     End Sub

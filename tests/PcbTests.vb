@@ -61,8 +61,10 @@ Public Class PcbTests
         Assert.AreEqual(New Rectangle(20, 30, 40, 25), Points().componentAreaRect(0))
         Assert.AreEqual(New Rectangle(200, 30, 10, 10), Points().componentSecondAreaRect(0))
 
+        Dim shown As Image = pcb.picPcbIm.Image
         pcb.btZoomIn.PerformClick()
         Assert.AreEqual(2400, pcb.picPcbIm.Width)
+        Assert.Throws(Of ArgumentException)(Function() shown.Width, "the copy a redraw replaced is freed")
         pcb.btZoomOut.PerformClick()
         Assert.AreEqual(1600, pcb.picPcbIm.Width)
         Dim before As Point = pcb.panPboxHoldedr.AutoScrollPosition
@@ -76,6 +78,8 @@ Public Class PcbTests
         Assert.IsTrue(File.Exists(Path.Combine(folder, "pcb.jpg")))
         Assert.IsTrue(File.Exists(Path.Combine(folder, "pcb.bin")))
         pcb.resetTestPoints()
+        pcb.btZoomIn.PerformClick()
+        Assert.AreEqual(2400, pcb.picPcbIm.Width, "zoom starts again from 1")
         Dialogs.Answer(profile)
         form.ButtonImportMIConfigs.PerformClick()
         Assert.AreEqual(0, pcb.FindReference("R1"))
@@ -92,6 +96,15 @@ Public Class PcbTests
         form.btTestSelectedComp.PerformClick()
         Assert.AreEqual(2, Points().testStatus(0), "green")
         Assert.AreEqual("2.1277%", CType(form.ComponentGridView.DataSource, DataTable).Rows(0)(14))
+    End Sub
+
+    <Test>
+    Public Sub RemovingAComponentKeepsTheStatusOfTheOthers()
+        pcb.AddReference("A")
+        pcb.AddReference("B")
+        pcb.SetTestStatus(1)
+        pcb.removeComponentReference("A")
+        Assert.AreEqual(2, Points().testStatus(pcb.FindReference("B")), "B stays green")
     End Sub
 
     <Test>

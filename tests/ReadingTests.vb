@@ -105,6 +105,12 @@ Public Class ReadingTests
         Dialogs.Answer()
         form.btSaveInputR.PerformClick()
         Assert.Contains("Please input valid number", Dialogs.Messages)
+        form.txbInputL.Text = "10"
+        form.cbLUnit.SelectedIndex = 1
+        form.cbPrimary.SelectedIndex = 2
+        form.cbSecondary.SelectedIndex = 1
+        Sorted("L 10u 0.05")
+        Assert.AreEqual(1.2566, CDbl(Meter.Field(form, "_qualityFactor")), 0.001, "Q is 1/D")
     End Sub
 
     <Test>
