@@ -674,7 +674,7 @@ Partial Public Class ComponentTestForm
 
         STARTED = True
 
-        _lcrInterface.MSMSetup_SetMeasurementType(0)
+        _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)
         _lcrInterface.MSMSetup_SetPrimaryType(0)
         _lcrInterface.MSMSetup_SetSecondaryType(0)
         _lcrInterface.MSMSetup_SetTestSpeed(0)

@@ -217,16 +217,16 @@ RestartTEST:
                 '*********************************
                 retSt = _lcrInterface.CIL_TimerLoop250mS()
 
-                ' A result of 0 reloads the interface settings, 1 and 2 set measurement status 6
-                ' and 7, and any other value shows the disconnect message.
+                ' Connecting reloads the interface settings, calibrating and measuring set the
+                ' measurement status, and any other state shows the disconnect message.
                 Select Case retSt
-                    Case 0
+                    Case CONNECTION_STATE.CS_CONNECTED
                         LCR_Interface_Setting_Load()
-                    Case 1
-                        _lcrInterface.SetMeasurementStatus(6)
-                    Case 2
-                        _lcrInterface.SetMeasurementStatus(7)
-                    Case 5
+                    Case CONNECTION_STATE.CS_DOING_CALIBRATE
+                        _lcrInterface.SetMeasurementStatus(Device_Display.MEASUREMENT_STATUS.MSS_CALIB)
+                    Case CONNECTION_STATE.CS_ON_MEASUREMENT
+                        _lcrInterface.SetMeasurementStatus(Device_Display.MEASUREMENT_STATUS.MSS_OK)
+                    Case CONNECTION_STATE.CS_FAIL
                         DisconnectMessage()
                     Case Else
                         DisconnectMessage()
@@ -496,7 +496,7 @@ FINISH_TEST:
     Private Function CircuitModeString() As String
         Dim str As String
 
-        If _lcrInterface.ReadSetupMeasurementType() <> 1 Then
+        If _lcrInterface.ReadSetupMeasurementType() <> MSMS_MEASUREMENT_TYPE_ESR Then
             If _lcrInterface.ReadSetupCircuitType() = 0 Then
                 str = "AUTO CIRCUIT"
             ElseIf _lcrInterface.ReadSetupCircuitType() = 1 Then

@@ -560,7 +560,7 @@ Partial Public Class ComponentTestForm
             EnableTilmers(False)
             ' The timers are paused while the meter is set to measurement type 0 and synced, then
             ' resumed.
-            _lcrInterface.MSMSetup_SetMeasurementType(0)
+            _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)
             _lcrInterface.GUI_SyncWith_LCR()
             _lcrInterface.UpdateDisplayLCR()
             _lcrInterface.GUI_SyncWith_LCR()
@@ -665,7 +665,7 @@ Partial Public Class ComponentTestForm
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         EnableTilmers(False)
-        _lcrInterface.MSMSetup_SetMeasurementType(0)
+        _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)
         _lcrInterface.GUI_SyncWith_LCR()
         _lcrInterface.UpdateDisplayLCR()
         _lcrInterface.GUI_SyncWith_LCR()

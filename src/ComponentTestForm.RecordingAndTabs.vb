@@ -110,7 +110,7 @@ Partial Public Class ComponentTestForm
             cbContinuityThreshold.Enabled = False
             tlySortSetup.Enabled = False
             cbPhaseAngle.Enabled = False
-            _lcrInterface.MSMSetup_SetMeasurementType(5)   ' 5: AUTO  (BUG FAST MEASURE=COMPARATOR)
+            _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_RECORDING)   ' 5: AUTO  (BUG FAST MEASURE=COMPARATOR)
             _lcrInterface.UpdateDisplayLCR()
 
             recordingInPtogress = True
@@ -132,7 +132,7 @@ Partial Public Class ComponentTestForm
 
     Private Sub btTestSelectedComp_Click(sender As Object, e As EventArgs) Handles btTestSelectedComp.Click
         EnableTilmers(False)
-        _lcrInterface.MSMSetup_SetMeasurementType(0)   'Maually
+        _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)   'Maually
         _lcrInterface.GUI_SyncWith_LCR()
         _lcrInterface.UpdateDisplayLCR()
         _lcrInterface.GUI_SyncWith_LCR()

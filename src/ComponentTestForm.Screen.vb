@@ -91,7 +91,7 @@ Partial Public Class ComponentTestForm
 
             ' Get Primary Type
             ' ----------------
-            If _lcrInterface.ReadSetupMeasurementType() = 0 Or _lcrInterface.ReadSetupMeasurementType() = 4 Or _lcrInterface.ReadSetupMeasurementType() = 5 Then
+            If _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_LCR Or _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_SORTING Or _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_RECORDING Then
                 ' The range index picks the unit scaling used by ComponentValueToString: 1 for
                 ' mOhm or mΩ, 2 for nH, 3 for pF, and 4 for any other unit text. Measurement types
                 ' not listed in this chain leave it at 0.
@@ -110,11 +110,11 @@ Partial Public Class ComponentTestForm
                 If _lcrInterface.ReadParamPrimaryType() = 4 Then  ' Impedance
                     vrangarr = 1
                 End If
-            ElseIf _lcrInterface.ReadSetupMeasurementType() = 1 Then
+            ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_ESR Then
                 vrangarr = 1
-            ElseIf _lcrInterface.ReadSetupMeasurementType() = 2 Then
+            ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_DCR Then
                 vrangarr = 1
-            ElseIf _lcrInterface.ReadSetupMeasurementType() = 6 Then
+            ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_CONTINUITY Then
                 vrangarr = 1
             End If
 
@@ -123,16 +123,16 @@ Partial Public Class ComponentTestForm
 
             ' Forms1 : Draw Screen / LCR_INTERFACE result
             ' ===========================================
-            If _lcrInterface.GetMeasurementStatus() = 0 And _lcrInterface.GetMeasurementSetup(7) <> 3 And _lcrInterface.GetMeasurementSetup(7) <> 7 Then
+            If _lcrInterface.GetMeasurementStatus() = 0 And _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) <> MSMS_MEASUREMENT_TYPE_DIODE And _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) <> 7 Then
 
                 a.Clear(GUI_ScreenBackground)
                 a.DrawString(Cxy, New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 92))
                 '-----------------------
                 ' Additinal values 
                 '-----------------------
-                If _lcrInterface.ReadSetupMeasurementType() = 0 Or _lcrInterface.ReadSetupMeasurementType() = 1 Then 'Auto or Csr/Rc
+                If _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_LCR Or _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_ESR Then 'Auto or Csr/Rc
                     If Range_text = "nH" Or Range_text = "pF" Then ' nH or pF    RS or RP or Q or D
-                        If _lcrInterface.ReadSetupMeasurementType() <> 1 Then
+                        If _lcrInterface.ReadSetupMeasurementType() <> MSMS_MEASUREMENT_TYPE_ESR Then
                             If _lcrInterface.ReadSetupSecondaryType() = 0 Then '  where Q or D
                                 If _lcrInterface.ReadSetupCircuitType() = 0 Then 'Auto select
                                     If _lcrInterface.ReadParamCircuitType() = 1 Then '  where RS or RP
@@ -194,11 +194,11 @@ Partial Public Class ComponentTestForm
                     End If
                     ' In ESR mode, |Z| is written at the same position as the secondary value, and
                     ' sScore takes the |Z| text.
-                    If _lcrInterface.ReadSetupMeasurementType() = 1 Then   ' ESR
+                    If _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_ESR Then   ' ESR
                         a.DrawString(ComponentValueToString(Z_abs_val, 0, 4, True), New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
                         sScore = ComponentValueToString(Z_abs_val, 0, 4, True)
                     End If
-                ElseIf _lcrInterface.ReadSetupMeasurementType() = 4 Then   'Sorting
+                ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_SORTING Then   'Sorting
                     '------------------------------
                     ' Reference Value & Threeshhold 
                     '------------------------------
@@ -229,7 +229,7 @@ Partial Public Class ComponentTestForm
                     End If
                     ModeStr = "Diff.= " + val_diff + " %"
                     a.DrawString(ModeStr, New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 110))
-                ElseIf _lcrInterface.ReadSetupMeasurementType() = 5 Then 'Record mode
+                ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_RECORDING Then 'Record mode
                     If _lcrInterface.GetMeasurementStatus() = 0 Then
                         ' Readings outside the range for their unit are not recorded, and the call
                         ' returns with only the circuit mode drawn. The raw limits are 200 to 1e10
@@ -265,7 +265,7 @@ Partial Public Class ComponentTestForm
                     ' The range index is saved so the compensation screen can format the recorded
                     ' statistics in the same unit after vrangarr has been recomputed.
                     GUI_Rec_Type = vrangarr
-                ElseIf _lcrInterface.ReadSetupMeasurementType() = 6 Then 'continuity mode
+                ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_CONTINUITY Then 'continuity mode
                     ' In continuity mode, the pass/fail background is painted only once per new
                     ' result. Later calls keep the plain background cleared at the top of this
                     ' branch.
@@ -282,7 +282,7 @@ Partial Public Class ComponentTestForm
                     a.DrawString("Continuity threshold < " + cbContinuityThreshold.Text, New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
                 End If
                 ' Frequency
-                If _lcrInterface.ReadSetupMeasurementType() <> 2 Then
+                If _lcrInterface.ReadSetupMeasurementType() <> MSMS_MEASUREMENT_TYPE_DCR Then
                     ' Index 0 is automatic and 1 to 5 are manual. Only the AF/MF label comes from
                     ' the index; the frequency text itself is GUI_ReturnStr from the log, drawn
                     ' just to its right.
@@ -307,7 +307,7 @@ Partial Public Class ComponentTestForm
                 End If
                 ' Main Value            just a text - "C" "V" "R" ...
                 ' Cval Value            main value expession as string C=109.89sgh...
-                If _lcrInterface.ReadSetupMeasurementType() = 0 Or _lcrInterface.ReadSetupMeasurementType() = 4 Or _lcrInterface.ReadSetupMeasurementType() = 5 Then ' AUTO or SHORT or record
+                If _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_LCR Or _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_SORTING Or _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_RECORDING Then ' AUTO or SHORT or record
                     If Range_text = "mOhm" Then
                         cs = "R"
                     ElseIf Range_text = "mΩ" Then
@@ -322,14 +322,14 @@ Partial Public Class ComponentTestForm
                     If _lcrInterface.ReadParamPrimaryType() = 4 Then 'if Impedance 
                         cs = "Z"
                     End If
-                ElseIf _lcrInterface.ReadSetupMeasurementType() = 1 Then 'ESR or Rc
+                ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_ESR Then 'ESR or Rc
                     cs = "ESR"
-                ElseIf _lcrInterface.ReadSetupMeasurementType() = 2 Then ' DCR
+                ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_DCR Then ' DCR
                     cs = "DCR"
                     ' DCR is always shown in mΩ. Because the unit is then neither nH nor pF, no
                     ' S/P symbol is drawn.
                     Range_text = "mΩ"
-                ElseIf _lcrInterface.ReadSetupMeasurementType() = 6 Then ' Continuity mode
+                ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_CONTINUITY Then ' Continuity mode
                     cs = "R "
                 Else
                     cs = ""
@@ -367,7 +367,7 @@ Partial Public Class ComponentTestForm
                     a.DrawString("FAIL", New Font("Calibri", 28, FontStyle.Bold), Brushes.White, New PointF(400, 20))
                 End If
                 ' Circuit Type  series or parallel
-                If (Range_text = "nH" Or Range_text = "pF") And _lcrInterface.ReadSetupMeasurementType() <> 1 Then
+                If (Range_text = "nH" Or Range_text = "pF") And _lcrInterface.ReadSetupMeasurementType() <> MSMS_MEASUREMENT_TYPE_ESR Then
                     ' The series/parallel mark is drawn only for L and C readings outside ESR
                     ' mode. A circuit type of 1 means series.
                     If (_lcrInterface.ReadParamCircuitType() = 1) Then '  where RS or RP
@@ -386,12 +386,12 @@ Partial Public Class ComponentTestForm
             ElseIf (_lcrInterface.GetMeasurementStatus() = 1) Then 'Under compensation
                 ' In record mode, nothing is redrawn here, so the previous frame stays apart from
                 ' the footer.
-                If _lcrInterface.ReadSetupMeasurementType() <> 5 Then 'record mode
+                If _lcrInterface.ReadSetupMeasurementType() <> MSMS_MEASUREMENT_TYPE_RECORDING Then 'record mode
                     a.Clear(GUI_ScreenBackground)
                     ' ModeStr still holds the circuit-mode text from CircuitModeString at this
                     ' point.
                     a.DrawString(ModeStr, New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 92))
-                    If _lcrInterface.ReadSetupMeasurementType() <> 2 Then
+                    If _lcrInterface.ReadSetupMeasurementType() <> MSMS_MEASUREMENT_TYPE_DCR Then
                         Select Case _lcrInterface.ReadSetupTestFrequency()
                             Case 0
                                 ' During compensation, the frequency is spelled out from the index
@@ -413,7 +413,7 @@ Partial Public Class ComponentTestForm
                     End If
                     ' Main Value            just a text - "C" "V" "R" ...
                     ' Cval Value            main value expession as string C=109.89sgh...
-                    If _lcrInterface.ReadSetupMeasurementType() = 0 Or _lcrInterface.ReadSetupMeasurementType() = 4 Or _lcrInterface.ReadSetupMeasurementType() = 5 Or _lcrInterface.ReadSetupMeasurementType() = 6 Then 'Auto
+                    If _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_LCR Or _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_SORTING Or _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_RECORDING Or _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_CONTINUITY Then 'Auto
                         Select Case _lcrInterface.ReadSetupPrimaryType()
                             Case 0
                                 ModeStr = "A"
@@ -426,9 +426,9 @@ Partial Public Class ComponentTestForm
                             Case 4
                                 ModeStr = "Z"
                         End Select
-                    ElseIf _lcrInterface.ReadSetupMeasurementType() = 1 Then 'ESR
+                    ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_ESR Then 'ESR
                         ModeStr = "ESR"
-                    ElseIf _lcrInterface.ReadSetupMeasurementType() = 2 Then
+                    ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_DCR Then
                         ModeStr = "DCR"
                     End If
                     a.DrawString(ModeStr, New Font("Calibri", 28, FontStyle.Bold), Brushes.LightYellow, New PointF(10, 30))
@@ -442,9 +442,9 @@ Partial Public Class ComponentTestForm
                         a.DrawString(ModeStr, New Font("Calibri", 28, FontStyle.Regular), Brushes.LightYellow, New PointF(74, 30))
                     End If
 
-                    If _lcrInterface.ReadSetupMeasurementType() = 4 Then
+                    If _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_SORTING Then
                         a.DrawString("SORTING MODE", New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
-                    ElseIf _lcrInterface.ReadSetupMeasurementType() = 5 Then 'Record mode
+                    ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_RECORDING Then 'Record mode
                         ' Statistics are drawn only after at least one reading has been recorded,
                         ' which keeps the count divisor non-zero.
                         If GUI_Rec_Count > 0 Then
@@ -457,12 +457,12 @@ Partial Public Class ComponentTestForm
                         Else
                             a.DrawString("RECORDING MODE", New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
                         End If
-                    ElseIf _lcrInterface.ReadSetupMeasurementType() = 6 Then 'continuity mode
+                    ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_CONTINUITY Then 'continuity mode
                         a.DrawString("CONTINUITY MODE", New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
                     End If
                 End If
             Else    'Return Status 
-                If _lcrInterface.GetMeasurementSetup(7) = 3 Or _lcrInterface.GetMeasurementSetup(7) = 7 Then
+                If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_DIODE Or _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = 7 Then
                     a.Clear(GUI_ScreenBackground)
 
                     ' Below software serial 119, ForwardCurrent is read as a code: 0 is short, 3
@@ -594,7 +594,7 @@ Partial Public Class ComponentTestForm
             '----------------
             ' Draw Footer 
             '----------------
-            If _lcrInterface.GetMeasurementSetup(7) <> 3 And _lcrInterface.GetMeasurementSetup(7) <> 7 Then
+            If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) <> MSMS_MEASUREMENT_TYPE_DIODE And _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) <> 7 Then
                 If _lcrInterface.ReadInfoSound() = 0 Then
                     ModeStr = "SOUND OFF"
                 Else
@@ -602,7 +602,7 @@ Partial Public Class ComponentTestForm
                 End If
                 a.DrawString(ModeStr, New Font("Calibri", 14, FontStyle.Regular), Brushes.LightYellow, New PointF(300, 10))
 
-                If _lcrInterface.ReadSetupMeasurementType() <> 2 Then
+                If _lcrInterface.ReadSetupMeasurementType() <> MSMS_MEASUREMENT_TYPE_DCR Then
                     ' The voltage index runs from 0 to 2 for AC. DC resistance always uses 1.0
                     ' VDC.
                     Select Case _lcrInterface.ReadSetupTestVoltage()

@@ -463,9 +463,9 @@ Partial Public Class ComponentTestForm
                 m_filter_value1 = m_filter_value2
                 m_filter_value2 = m_value
                 If filter(m_value) = True Then
-                    ' GetMeasurementSetup(7) = 2 blanks every value except DCR before the row is
+                    ' A DCR measurement blanks every value except DCR before the row is
                     ' written.
-                    If _lcrInterface.GetMeasurementSetup(7) = 2 Then
+                    If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_DCR Then
                         _measurementMode = Nothing
                         m_freq = Nothing
                         _resistance = Nothing
@@ -479,7 +479,7 @@ Partial Public Class ComponentTestForm
                         m_theta = Nothing
                         m_esr = Nothing
                     End If
-                    If _lcrInterface.GetMeasurementSetup(7) = 0 Then
+                    If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_LCR Then
                         ' If the parameters cannot be read, no row is added.
                         If _lcrInterface.ReadMeasurementParam = False Then
                             Return False
@@ -509,7 +509,7 @@ Partial Public Class ComponentTestForm
                             _capacitance = Nothing
                         End If
                     End If
-                    If _lcrInterface.GetMeasurementSetup(7) = 1 Then
+                    If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_ESR Then
                         _measurementMode = Nothing
                         _seriesResistance = Nothing
                         _parallelResistance = Nothing
@@ -586,7 +586,7 @@ Partial Public Class ComponentTestForm
                 If cbLoggingMode.SelectedIndex <= 1 Then
                     If filter(m_value) = True Then
 
-                        If _lcrInterface.GetMeasurementSetup(7) = 2 Then
+                        If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_DCR Then
                             _measurementMode = Nothing
                             m_freq = Nothing
                             _resistance = Nothing
@@ -600,7 +600,7 @@ Partial Public Class ComponentTestForm
                             m_theta = Nothing
                             m_esr = Nothing
                         End If
-                        If _lcrInterface.GetMeasurementSetup(7) = 0 Then
+                        If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_LCR Then
                             If _lcrInterface.ReadMeasurementParam = False Then
                                 Return
                             End If
@@ -627,7 +627,7 @@ Partial Public Class ComponentTestForm
                                 _capacitance = Nothing
                             End If
                         End If
-                        If _lcrInterface.GetMeasurementSetup(7) = 1 Then
+                        If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_ESR Then
                             _measurementMode = Nothing
                             _seriesResistance = Nothing
                             _parallelResistance = Nothing

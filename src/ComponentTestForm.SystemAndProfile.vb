@@ -137,15 +137,15 @@ Partial Public Class ComponentTestForm
 
         measureTimer.Enabled = False
 
-        _lcrInterface.SetCalConfig(15, 1)
-        _lcrInterface.SetMeasurementSetup(402653184, 2)
+        _lcrInterface.SetCalConfig(CAL_CONFIG_SELFCAL, CALCF_OPEN_TIPS)
+        _lcrInterface.SetMeasurementSetup(MSM_SETUP_STATE, 2)
         If Not _lcrInterface.GUI_UpdateCal() Then
             measureTimer.Enabled = True
             Exit Sub
         End If
         MsgBox("Open LCR-Pro1 probes and press OK")
-        _lcrInterface.SetCalConfig(15, 2)
-        _lcrInterface.SetMeasurementSetup(402653184, 2)
+        _lcrInterface.SetCalConfig(CAL_CONFIG_SELFCAL, CALCF_OPEN_START)
+        _lcrInterface.SetMeasurementSetup(MSM_SETUP_STATE, 2)
         If Not _lcrInterface.GUI_UpdateCal() Then
             measureTimer.Enabled = True
             Exit Sub
@@ -158,7 +158,7 @@ Partial Public Class ComponentTestForm
 
         _lcrInterface.LCR_UpdateCal()
 
-        If _lcrInterface.GetCalConfig(15) = 3 Then
+        If _lcrInterface.GetCalConfig(CAL_CONFIG_SELFCAL) = CALCF_OPEN_PASS Then
             GUI_Message = "Open calibration - PASS"
             GUI_Message_timer = 4
         Else
@@ -177,15 +177,15 @@ Partial Public Class ComponentTestForm
         System.Threading.Thread.Sleep(200)
 
         measureTimer.Enabled = False
-        _lcrInterface.SetCalConfig(15, 6)
-        _lcrInterface.SetMeasurementSetup(402653184, 2)
+        _lcrInterface.SetCalConfig(CAL_CONFIG_SELFCAL, CALCF_SHORT_TIPS)
+        _lcrInterface.SetMeasurementSetup(MSM_SETUP_STATE, 2)
         If Not _lcrInterface.GUI_UpdateCal() Then
             measureTimer.Enabled = True
             Exit Sub
         End If
         MsgBox("Close LCR-Pro1 probes and press OK")
-        _lcrInterface.SetCalConfig(15, 7)
-        _lcrInterface.SetMeasurementSetup(402653184, 2)
+        _lcrInterface.SetCalConfig(CAL_CONFIG_SELFCAL, CALCF_SHORT_START)
+        _lcrInterface.SetMeasurementSetup(MSM_SETUP_STATE, 2)
         If Not _lcrInterface.GUI_UpdateCal() Then
             measureTimer.Enabled = True
             Exit Sub
@@ -198,7 +198,7 @@ Partial Public Class ComponentTestForm
 
         _lcrInterface.LCR_UpdateCal()
 
-        If _lcrInterface.GetCalConfig(15) = 8 Then
+        If _lcrInterface.GetCalConfig(CAL_CONFIG_SELFCAL) = CALCF_SHORT_PASS Then
             GUI_Message = "Short calibration - PASS"
             GUI_Message_timer = 4
         Else
@@ -313,7 +313,7 @@ Partial Public Class ComponentTestForm
 
         GUI_PassValue = ""
         EnableTilmers(False)
-        _lcrInterface.MSMSetup_SetMeasurementType(0)
+        _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)
         _lcrInterface.GUI_SyncWith_LCR()
         _lcrInterface.UpdateDisplayLCR()
         _lcrInterface.GUI_SyncWith_LCR()

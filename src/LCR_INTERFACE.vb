@@ -174,11 +174,11 @@ Public Class LCR_INTERFACE
                 m_primary_value = cil.PrimaryValue
                 ' The same field masks serve the setup reads, but here they read the parameters of
                 ' the finished measurement, which can differ from the current setup.
-                m_primary_type = cil.GetMeasurementParameter(&H38UI)
-                m_primary_test_freq = cil.GetMeasurementParameter(&HE00UI)
+                m_primary_type = cil.GetMeasurementParameter(MSM_PARAMETER_PRIMARY_TYPE)
+                m_primary_test_freq = cil.GetMeasurementParameter(MSM_PARAMETER_TEST_FREQ)
                 m_secondary_value = cil.SecondaryValue
-                m_secondary_type = cil.GetMeasurementParameter(&H100UI)
-                m_circuit_mode = cil.GetMeasurementParameter(&HC0UI)
+                m_secondary_type = cil.GetMeasurementParameter(MSM_PARAMETER_SECONDARY_SETTING)
+                m_circuit_mode = cil.GetMeasurementParameter(MSM_PARAMETER_CIRCUIT_SETTING)
                 m_forward_voltage = cil.ForwardVoltage
                 m_forward_current = cil.ForwardCurrent
                 m_reverse_voltage = cil.ReverseVoltage
@@ -455,11 +455,11 @@ Public Class LCR_INTERFACE
     End Function
 
     Public Function Parameters_MeasurementType() As Integer
-        Return cil.GetMeasurementParameter(&H7UI)
+        Return cil.GetMeasurementParameter(MSM_PARAM_MEASUREMENT_TYPE)
     End Function
 
     Public Function Parameters_PrimaryType() As Integer
-        Return cil.GetMeasurementParameter(&H38UI)
+        Return cil.GetMeasurementParameter(MSM_PARAMETER_PRIMARY_TYPE)
     End Function
 
     '*********************************************************
@@ -476,170 +476,170 @@ Public Class LCR_INTERFACE
 
 
     Public Function ReadSetupMeasurementType() As Integer
-        Return cil.GetMeasurementSetup(&H7UI)
+        Return cil.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE)
     End Function
     Public Function ReadSetupPrimaryType() As Integer
-        Return cil.GetMeasurementSetup(&H38UI)
+        Return cil.GetMeasurementSetup(MSM_SETUP_PRIMARY_TYPE)
     End Function
     Public Function ReadSetupCircuitType() As Integer
-        Return cil.GetMeasurementSetup(&HC0UI)
+        Return cil.GetMeasurementSetup(MSM_SETUP_CIRCUIT_SETTING)
     End Function
 
     Public Function ReadParamPrimaryType() As Integer
-        Return cil.GetMeasurementParameter(&H38UI)
+        Return cil.GetMeasurementParameter(MSM_PARAMETER_PRIMARY_TYPE)
     End Function
     Public Function ReadParamCircuitType() As Integer
-        Return cil.GetMeasurementParameter(&HC0UI)
+        Return cil.GetMeasurementParameter(MSM_PARAMETER_CIRCUIT_SETTING)
     End Function
 
     Public Function ReadSetupSecondaryType() As Integer
-        Return cil.GetMeasurementSetup(&H100UI)
+        Return cil.GetMeasurementSetup(MSM_SETUP_SECONDARY_SETTING)
     End Function
     Public Function ReadSetupTestFrequency() As Integer
-        Return cil.GetMeasurementSetup(&HE00UI)
+        Return cil.GetMeasurementSetup(MSM_SETUP_TEST_FREQ)
     End Function
     Public Function ReadParamTestFrequency() As Integer
-        Return cil.GetMeasurementParameter(&HE00UI)
+        Return cil.GetMeasurementParameter(MSM_PARAMETER_TEST_FREQ)
     End Function
     Public Function ReadSetupTestVoltage() As Integer
-        Return cil.GetMeasurementSetup(&H3000UI)
+        Return cil.GetMeasurementSetup(MSM_SETUP_TEST_VOLTAGE)
     End Function
     Public Function ReadSetupPhaseAngle() As Integer
-        Return cil.GetMeasurementSetup(&H1C000UI)
+        Return cil.GetMeasurementSetup(MSM_SETUP_PHASE_ANGLE)
     End Function
     Public Function ReadSetupTestSpeed() As Integer
-        Return cil.GetMeasurementSetup(&HE0000UI)
+        Return cil.GetMeasurementSetup(MSM_SETUP_TEST_SPEED)
     End Function
 
     Public Function MSMSetup_GetMeasurementType(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&H7UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE)
         Return True
     End Function
 
     Public Function MSMSetup_GetPrimaryType(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&H38UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_PRIMARY_TYPE)
         Return True
     End Function
 
     Public Function MSMSetup_GetCircuitType(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&HC0UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_CIRCUIT_SETTING)
         Return True
     End Function
 
     Public Function MSMSetup_GetSecondaryType(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&H100UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_SECONDARY_SETTING)
         Return True
     End Function
 
     Public Function MSMSetup_GetTestFrequency(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&HE00UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_TEST_FREQ)
         Return True
     End Function
 
     Public Function MSMSetup_GetTestVoltage(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&H3000UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_TEST_VOLTAGE)
         Return True
     End Function
 
     Public Function MSMSetup_GetPhaseAngle(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&H1C000UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_PHASE_ANGLE)
         Return True
     End Function
 
     Public Function MSMSetup_GetTestSpeed(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&HE0000UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_TEST_SPEED)
         Return True
     End Function
 
     Public Function MSMSetup_GetTolerance(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&H700000UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_TOLERANCE)
         Return True
     End Function
 
     Public Function MSMSetup_GetContinuity(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&H3800000UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_CONTINUITY)
         Return True
     End Function
 
     Public Function MSMSetup_GetDisplayOnOff(ByRef val As UInt32) As Boolean
 
-        val = cil.GetMeasurementSetup(&H40000000UI)
+        val = cil.GetMeasurementSetup(MSM_SETUP_DISPLAY)
         Return True
     End Function
 
     Public Function MSMSetup_SetMeasurementType(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&H7UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetPrimaryType(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&H38UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_PRIMARY_TYPE, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetCircuitType(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&HC0UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_CIRCUIT_SETTING, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetSecondaryType(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&H100UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_SECONDARY_SETTING, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetTestFrequency(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&HE00UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_TEST_FREQ, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetTestVoltage(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&H3000UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_TEST_VOLTAGE, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetPhaseAngle(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&H1C000UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_PHASE_ANGLE, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetTestSpeed(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&HE0000UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_TEST_SPEED, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetTolerance(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&H700000UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_TOLERANCE, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetContinuity(ByVal arg As UInt32) As Boolean
-        cil.SetMeasurementSetup(&H3800000UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_CONTINUITY, arg)
         cil.UpdateLcrScreen()
         Return True
     End Function
 
     Public Function MSMSetup_SetDisplayOnOff(ByVal arg As UInt32) As Boolean
 
-        cil.SetMeasurementSetup(&H40000000UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_DISPLAY, arg)
         cil.UpdateLcrScreen()
 
 
@@ -660,7 +660,7 @@ Public Class LCR_INTERFACE
 
     Public Function MSMSetup_SetBuzzerBeep(ByVal arg As UInt32) As Boolean
 
-        cil.SetMeasurementSetup(&H20000000UI, arg)
+        cil.SetMeasurementSetup(MSM_SETUP_BUZZER, arg)
         cil.UpdateLcrScreen()
 
         Return True
@@ -669,39 +669,39 @@ Public Class LCR_INTERFACE
 
     Public Function SYSInfo_GetDisplayMode(ByRef val As UInt32) As Boolean
 
-        val = cil.GetSystemInformation(&H1UI)
+        val = cil.GetSystemInformation(SYS_INFO_DISPLAY_MODE)
         Return True
 
     End Function
     Public Function ReadInfoDispMode() As Integer
 
-        Return cil.GetSystemInformation(&H1UI)
+        Return cil.GetSystemInformation(SYS_INFO_DISPLAY_MODE)
 
     End Function
 
     Public Function SYSInfo_GetDisplayContrast(ByRef val As UInt32) As Boolean
 
-        val = cil.GetSystemInformation(&H1EUI)
+        val = cil.GetSystemInformation(SYS_INFO_CONTRAST)
         Return True
 
     End Function
 
     Public Function SYSInfo_GetSound(ByRef val As UInt32) As Boolean
 
-        val = cil.GetSystemInformation(&H20UI)
+        val = cil.GetSystemInformation(SYS_INFO_SOUND)
         Return True
 
     End Function
 
     Public Function ReadInfoSound() As Integer
 
-        Return cil.GetSystemInformation(&H20UI)
+        Return cil.GetSystemInformation(SYS_INFO_SOUND)
 
     End Function
 
     Public Function SYSInfo_GetTimeout(ByRef val As UInt32) As Boolean
 
-        val = cil.GetSystemInformation(&H1C0UI)
+        val = cil.GetSystemInformation(SYS_INFO_TIMEOUT)
         Return True
 
     End Function
@@ -734,27 +734,27 @@ Public Class LCR_INTERFACE
 
     Public Function SYSInfo_GetBatteryLevel(ByRef val As UInt32) As Boolean
 
-        val = cil.GetSystemInformation(&H3C00000UI)
+        val = cil.GetSystemInformation(SYS_INFO_BAT_LEVEL)
         Return True
 
     End Function
 
     Public Function ReadInfoBatteryLevel() As Integer
 
-        Return cil.GetSystemInformation(&H3C00000UI)
+        Return cil.GetSystemInformation(SYS_INFO_BAT_LEVEL)
 
     End Function
 
     Public Function SYSInfo_IsBatteryCharging(ByRef val As UInt32) As Boolean
 
-        val = cil.GetSystemInformation(&H4000000UI)
+        val = cil.GetSystemInformation(SYS_INFO_BAT_CHARGING)
         Return True
 
     End Function
 
     Public Function SYSInfo_SetDisplayMode(ByVal arg As UInt32) As Boolean
 
-        cil.SetSystemInformation(&H1UI, arg)
+        cil.SetSystemInformation(SYS_INFO_DISPLAY_MODE, arg)
         ' Only the display mode setter sends system information here; the contrast, sound and
         ' timeout setters make no SendSysteminformationToLCR call.
         cil.SendSysteminformationToLCR()
@@ -765,7 +765,7 @@ Public Class LCR_INTERFACE
 
     Public Function SYSInfo_SetDisplayContrast(ByVal arg As UInt32) As Boolean
 
-        cil.SetSystemInformation(&H1EUI, arg)
+        cil.SetSystemInformation(SYS_INFO_CONTRAST, arg)
 
         cil.UpdateLcrScreen()
         Return True
@@ -774,14 +774,14 @@ Public Class LCR_INTERFACE
 
     Public Sub SYSInfo_SetSound(ByVal arg As UInt32)
 
-        cil.SetSystemInformation(&H20UI, arg)
+        cil.SetSystemInformation(SYS_INFO_SOUND, arg)
         cil.UpdateLcrScreen()
 
     End Sub
 
     Public Function SYSInfo_SetTimeout(ByVal arg As UInt32) As Boolean
 
-        cil.SetSystemInformation(&H1C0UI, arg)
+        cil.SetSystemInformation(SYS_INFO_TIMEOUT, arg)
         cil.UpdateLcrScreen()
         Return True
 
@@ -791,10 +791,10 @@ Public Class LCR_INTERFACE
 
     Public Sub SYSInfo_Update()
 
-        ' System information is written before the measurement setup; the field set at &H18000000
-        ' goes out with WriteMeasurementSetupToLCR.
+        ' System information is written before the measurement setup; the state field
+        ' (MSM_SETUP_STATE) goes out with WriteMeasurementSetupToLCR.
         cil.WriteSysteminformationToLCR()
-        cil.SetMeasurementSetup(&H18000000UI, 2)
+        cil.SetMeasurementSetup(MSM_SETUP_STATE, 2)
         cil.WriteMeasurementSetupToLCR()
 
     End Sub
@@ -1004,7 +1004,7 @@ Public Class LCR_INTERFACE
     ''' This always returns 0, because GUI_SyncWith_LCR always returns True.
     ''' </summary>
     Public Function UpdateDisplayLCR() As Byte
-        SetMeasurementSetup(&H18000000UI, 1 << 28)
+        SetMeasurementSetup(MSM_SETUP_STATE, MSMS_STATE_UPDATE)
         If (GUI_SyncWith_LCR() = False) Then
             Return 1
         End If
@@ -1014,7 +1014,7 @@ Public Class LCR_INTERFACE
     Public Function CIL_IsDiodeMeasured() As Integer
         ' Only measurement types 3 and 7 start a diode measurement; every other type returns 0
         ' without touching the device.
-        If (GetMeasurementSetup(&H7UI) = 3 Or GetMeasurementSetup(&H7UI) = 7) Then
+        If (GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_DIODE Or GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = 7) Then
             Return cil.MakeDiodeMeasurement()
         Else
             Return 0
