@@ -47,7 +47,7 @@ Partial Class ComponentTestForm
     Friend WithEvents btDisplayOnOff As Button
     Friend WithEvents tlyMIConfig As TableLayoutPanel
     Friend WithEvents lbMIMeasureSetup As Label
-    Friend WithEvents tylMIMeasureSetup As TableLayoutPanel
+    Friend WithEvents tlyMIMeasureSetup As TableLayoutPanel
     Friend WithEvents ButtonImportMIConfigs As Button
     Friend WithEvents Label1 As Label
 End Class

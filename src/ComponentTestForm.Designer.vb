@@ -9,7 +9,7 @@ Partial Class ComponentTestForm
         Me.components = New System.ComponentModel.Container()
         Dim resources As ComponentModel.ComponentResourceManager = New ComponentModel.ComponentResourceManager(GetType(ComponentTestForm))
         Me.btOpenCalibration = New System.Windows.Forms.Button()
-        Me.LabelOpenCaliration = New System.Windows.Forms.Label()
+        Me.LabelOpenCalibration = New System.Windows.Forms.Label()
         Me.LabelShortCalibration = New System.Windows.Forms.Label()
         Me.btShortCalibration = New System.Windows.Forms.Button()
         Me.LabelTimeout = New System.Windows.Forms.Label()
@@ -126,7 +126,7 @@ Partial Class ComponentTestForm
         Me.btNewItem = New System.Windows.Forms.Button()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.btClearTestResults = New System.Windows.Forms.Button()
-        Me.tylMIMeasureSetup = New System.Windows.Forms.TableLayoutPanel()
+        Me.tlyMIMeasureSetup = New System.Windows.Forms.TableLayoutPanel()
         Me.btAddComponent = New System.Windows.Forms.Button()
         Me.btDeleteItem = New System.Windows.Forms.Button()
         Me.btSaveProfile = New System.Windows.Forms.Button()
@@ -186,7 +186,7 @@ Partial Class ComponentTestForm
         Me.tabPageMultipleID.SuspendLayout()
         Me.tlyMIConfig.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
-        Me.tylMIMeasureSetup.SuspendLayout()
+        Me.tlyMIMeasureSetup.SuspendLayout()
         Me.SuspendLayout()
         '
         'btOpenCalibration
@@ -201,17 +201,17 @@ Partial Class ComponentTestForm
         Me.btOpenCalibration.Text = "Start"
         Me.btOpenCalibration.UseVisualStyleBackColor = True
         '
-        'LabelOpenCaliration
+        'LabelOpenCalibration
         '
-        Me.LabelOpenCaliration.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.LabelOpenCalibration.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.LabelOpenCaliration.AutoSize = True
-        Me.LabelOpenCaliration.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelOpenCaliration.Location = New System.Drawing.Point(3, 26)
-        Me.LabelOpenCaliration.Name = "LabelOpenCaliration"
-        Me.LabelOpenCaliration.Size = New System.Drawing.Size(182, 25)
-        Me.LabelOpenCaliration.TabIndex = 1
-        Me.LabelOpenCaliration.Text = "Open Caliration"
+        Me.LabelOpenCalibration.AutoSize = True
+        Me.LabelOpenCalibration.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelOpenCalibration.Location = New System.Drawing.Point(3, 26)
+        Me.LabelOpenCalibration.Name = "LabelOpenCalibration"
+        Me.LabelOpenCalibration.Size = New System.Drawing.Size(182, 25)
+        Me.LabelOpenCalibration.TabIndex = 1
+        Me.LabelOpenCalibration.Text = "Open Caliration"
         '
         'LabelShortCalibration
         '
@@ -1653,7 +1653,7 @@ Partial Class ComponentTestForm
         Me.tlySelfCalibration.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 40.3183!))
         Me.tlySelfCalibration.Controls.Add(Me.lbSelfCalibration, 0, 0)
         Me.tlySelfCalibration.Controls.Add(Me.LabelShortCalibration, 0, 2)
-        Me.tlySelfCalibration.Controls.Add(Me.LabelOpenCaliration, 0, 1)
+        Me.tlySelfCalibration.Controls.Add(Me.LabelOpenCalibration, 0, 1)
         Me.tlySelfCalibration.Controls.Add(Me.btOpenCalibration, 2, 1)
         Me.tlySelfCalibration.Controls.Add(Me.btShortCalibration, 2, 2)
         Me.tlySelfCalibration.Location = New System.Drawing.Point(3, 283)
@@ -1756,7 +1756,7 @@ Partial Class ComponentTestForm
         Me.tlyMIConfig.Controls.Add(Me.Button2, 0, 2)
         Me.tlyMIConfig.Controls.Add(Me.btTestSelectedComp, 0, 3)
         Me.tlyMIConfig.Controls.Add(Me.TableLayoutPanel1, 0, 4)
-        Me.tlyMIConfig.Controls.Add(Me.tylMIMeasureSetup, 0, 1)
+        Me.tlyMIConfig.Controls.Add(Me.tlyMIMeasureSetup, 0, 1)
         Me.tlyMIConfig.Controls.Add(Me.lbStatus, 0, 5)
         Me.tlyMIConfig.Enabled = False
         Me.tlyMIConfig.Location = New System.Drawing.Point(0, 0)
@@ -1862,62 +1862,62 @@ Partial Class ComponentTestForm
         Me.btClearTestResults.Text = "Clear"
         Me.btClearTestResults.UseVisualStyleBackColor = True
         '
-        'tylMIMeasureSetup
+        'tlyMIMeasureSetup
         '
-        Me.tylMIMeasureSetup.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.tlyMIMeasureSetup.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.tylMIMeasureSetup.ColumnCount = 3
-        Me.tylMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.27496!))
-        Me.tylMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.68421!))
-        Me.tylMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.15789!))
-        Me.tylMIMeasureSetup.Controls.Add(Me.btAddComponent, 0, 10)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btDeleteItem, 2, 10)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btSaveProfile, 2, 0)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMITolerance, 0, 9)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIStatus, 2, 4)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMITolerance, 1, 9)
-        Me.tylMIMeasureSetup.Controls.Add(Me.ButtonImportMIConfigs, 1, 0)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMIInputNewR, 0, 6)
-        Me.tylMIMeasureSetup.Controls.Add(Me.Label1, 0, 5)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMITestFreq, 0, 4)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMITestVoltage, 1, 5)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMIFreq, 1, 4)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMIRUnit, 2, 6)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btNewProfile, 0, 0)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbComponentDesignator, 0, 3)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIComponent, 1, 3)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMIPrimary, 1, 2)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btMIPrevComp, 1, 10)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMIInputNewC, 0, 7)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMIInputNewL, 0, 8)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMICUnit, 2, 7)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIInputC, 1, 7)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIInputL, 1, 8)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMILUnit, 2, 8)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMIPrimary, 0, 2)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIInputR, 1, 6)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btPcbImage, 0, 11)
-        Me.tylMIMeasureSetup.Controls.Add(Me.chbProfileLock, 0, 12)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btSaveComponent, 2, 11)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btPause, 2, 12)
-        Me.tylMIMeasureSetup.Location = New System.Drawing.Point(3, 30)
-        Me.tylMIMeasureSetup.Name = "tylMIMeasureSetup"
-        Me.tylMIMeasureSetup.RowCount = 13
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 1.072292!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 7.969473!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 7.942906!))
-        Me.tylMIMeasureSetup.Size = New System.Drawing.Size(380, 351)
-        Me.tylMIMeasureSetup.TabIndex = 23
+        Me.tlyMIMeasureSetup.ColumnCount = 3
+        Me.tlyMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.27496!))
+        Me.tlyMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.68421!))
+        Me.tlyMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.15789!))
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btAddComponent, 0, 10)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btDeleteItem, 2, 10)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btSaveProfile, 2, 0)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMITolerance, 0, 9)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIStatus, 2, 4)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMITolerance, 1, 9)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.ButtonImportMIConfigs, 1, 0)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMIInputNewR, 0, 6)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.Label1, 0, 5)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMITestFreq, 0, 4)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMITestVoltage, 1, 5)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMIFreq, 1, 4)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMIRUnit, 2, 6)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btNewProfile, 0, 0)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbComponentDesignator, 0, 3)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIComponent, 1, 3)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMIPrimary, 1, 2)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btMIPrevComp, 1, 10)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMIInputNewC, 0, 7)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMIInputNewL, 0, 8)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMICUnit, 2, 7)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIInputC, 1, 7)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIInputL, 1, 8)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMILUnit, 2, 8)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMIPrimary, 0, 2)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIInputR, 1, 6)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btPcbImage, 0, 11)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.chbProfileLock, 0, 12)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btSaveComponent, 2, 11)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btPause, 2, 12)
+        Me.tlyMIMeasureSetup.Location = New System.Drawing.Point(3, 30)
+        Me.tlyMIMeasureSetup.Name = "tlyMIMeasureSetup"
+        Me.tlyMIMeasureSetup.RowCount = 13
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 1.072292!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 8.301534!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 7.969473!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 7.942906!))
+        Me.tlyMIMeasureSetup.Size = New System.Drawing.Size(380, 351)
+        Me.tlyMIMeasureSetup.TabIndex = 23
         '
         'btAddComponent
         '
@@ -2237,7 +2237,7 @@ Partial Class ComponentTestForm
         '
         Me.btPcbImage.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.tylMIMeasureSetup.SetColumnSpan(Me.btPcbImage, 2)
+        Me.tlyMIMeasureSetup.SetColumnSpan(Me.btPcbImage, 2)
         Me.btPcbImage.Enabled = False
         Me.btPcbImage.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btPcbImage.Location = New System.Drawing.Point(0, 293)
@@ -2253,7 +2253,7 @@ Partial Class ComponentTestForm
         Me.chbProfileLock.AutoSize = True
         Me.chbProfileLock.Checked = True
         Me.chbProfileLock.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.tylMIMeasureSetup.SetColumnSpan(Me.chbProfileLock, 2)
+        Me.tlyMIMeasureSetup.SetColumnSpan(Me.chbProfileLock, 2)
         Me.chbProfileLock.Location = New System.Drawing.Point(3, 323)
         Me.chbProfileLock.Name = "chbProfileLock"
         Me.chbProfileLock.Size = New System.Drawing.Size(118, 20)
@@ -2362,8 +2362,8 @@ Partial Class ComponentTestForm
         Me.tlyMIConfig.ResumeLayout(False)
         Me.tlyMIConfig.PerformLayout()
         Me.TableLayoutPanel1.ResumeLayout(False)
-        Me.tylMIMeasureSetup.ResumeLayout(False)
-        Me.tylMIMeasureSetup.PerformLayout()
+        Me.tlyMIMeasureSetup.ResumeLayout(False)
+        Me.tlyMIMeasureSetup.PerformLayout()
         Me.ResumeLayout(False)
 
     End Sub

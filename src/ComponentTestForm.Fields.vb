@@ -34,7 +34,7 @@ Partial Public Class ComponentTestForm
     Private creatingMidProfile As Boolean = False
     Private myMessageVisible As Boolean = False
     Private componentSaved As Boolean = False
-    Private sysAutosetCofirm As Boolean = False
+    Private sysAutosetConfirm As Boolean = False
     Private formLoaded As Boolean = False
 
 #End Region
@@ -85,7 +85,7 @@ Partial Public Class ComponentTestForm
     Dim GUI_Rec_Count As Integer = 0
     Dim GUI_Rec_Type As Integer = 0
     Dim GUI_PassValue As String = ""
-    Dim recordingInPtogress As Boolean = False
+    Dim recordingInProgress As Boolean = False
     ''' <summary>
     ''' Starts at -1, so no real tab index matches it at first.
     ''' </summary>

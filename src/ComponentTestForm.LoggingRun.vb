@@ -330,7 +330,7 @@ Partial Public Class ComponentTestForm
         DrawScreen(Me.picConfig)
         _lcrInterface.GUI_SyncWith_LCR()
         tlyMIConfig.Enabled = True
-        sysAutosetCofirm = False
+        sysAutosetConfirm = False
         timerBusy = False
 
     End Sub

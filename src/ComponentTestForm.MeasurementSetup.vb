@@ -28,7 +28,7 @@ Partial Public Class ComponentTestForm
 
         ' Changing any of these combos ends a recording in progress. Every control the recording
         ' had locked is unlocked, and measureTimer restarts.
-        If recordingInPtogress = True Then
+        If recordingInProgress = True Then
             cbPrimary.Enabled = True
             cbSecondary.Enabled = True
             cbFreq.Enabled = True
@@ -41,7 +41,7 @@ Partial Public Class ComponentTestForm
             btStartLogging.Enabled = True
             TabControlSettings.TabPages.Item(3).Enabled = True
 
-            recordingInPtogress = False
+            recordingInProgress = False
             btStartStopRecording.Text = "Start Recording"
             measureTimer.Enabled = True
 
@@ -732,7 +732,7 @@ Partial Public Class ComponentTestForm
     ''' The result is True only when the GUI was synced before and after UpdateDisplayLCR and that
     ''' call returned something other than 1. Otherwise it is False.
     ''' </summary>
-    Private Function UpdateSystenSettingLCR() As Object
+    Private Function UpdateSystemSettingLCR() As Object
         Dim f As Object = False
         If _lcrInterface.GUI_SyncWith_LCR = True Then
             If _lcrInterface.UpdateDisplayLCR() <> 1 Then

@@ -541,7 +541,7 @@ Partial Public Class ComponentTestForm
                     Exit Sub
                 End If
                 If (File.Exists(imgFilePath.FileName)) Then
-                    fGraphicInterface.LoadPCBImmageTemplate(imgFilePath.FileName)
+                    fGraphicInterface.LoadPCBImageTemplate(imgFilePath.FileName)
                     fGraphicInterface.Show()
                     btPcbImage.Enabled = True
                 End If
@@ -557,14 +557,14 @@ Partial Public Class ComponentTestForm
         Try
             ' Start automatic measurement
             '------------------------------
-            EnableTilmers(False)
+            EnableTimers(False)
             ' The timers are paused while the meter is set to measurement type 0 and synced, then
             ' resumed.
             _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)
             _lcrInterface.GUI_SyncWith_LCR()
             _lcrInterface.UpdateDisplayLCR()
             _lcrInterface.GUI_SyncWith_LCR()
-            EnableTilmers(True)
+            EnableTimers(True)
             '------------------------------
 
             GUI_PassValue = ""
@@ -606,7 +606,7 @@ Partial Public Class ComponentTestForm
             cbMIPrimary.SelectedIndex = 0
 
         Catch ex As Exception
-            EnableTilmers(True)
+            EnableTimers(True)
             MyMsg(ex.Message)
         End Try
 
@@ -664,12 +664,12 @@ Partial Public Class ComponentTestForm
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        EnableTilmers(False)
+        EnableTimers(False)
         _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)
         _lcrInterface.GUI_SyncWith_LCR()
         _lcrInterface.UpdateDisplayLCR()
         _lcrInterface.GUI_SyncWith_LCR()
-        EnableTilmers(True)
+        EnableTimers(True)
 
         ' The meter is synced before this check, so that step runs even when the profile is empty.
         If (ComponentGridView.Rows.Count = 0) Then

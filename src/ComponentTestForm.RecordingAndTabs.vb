@@ -113,12 +113,12 @@ Partial Public Class ComponentTestForm
             _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_RECORDING)   ' 5: AUTO  (BUG FAST MEASURE=COMPARATOR)
             _lcrInterface.UpdateDisplayLCR()
 
-            recordingInPtogress = True
+            recordingInProgress = True
             readTimer.Enabled = True
             measureTimer.Enabled = True
         Else
             If btStartStopRecording.Text = "Resume Recording" Then
-                recordingInPtogress = True
+                recordingInProgress = True
                 readTimer.Enabled = True
                 measureTimer.Enabled = True
                 btStartStopRecording.Text = "Pause Recording"
@@ -131,12 +131,12 @@ Partial Public Class ComponentTestForm
     End Sub
 
     Private Sub btTestSelectedComp_Click(sender As Object, e As EventArgs) Handles btTestSelectedComp.Click
-        EnableTilmers(False)
+        EnableTimers(False)
         _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)   'Maually
         _lcrInterface.GUI_SyncWith_LCR()
         _lcrInterface.UpdateDisplayLCR()
         _lcrInterface.GUI_SyncWith_LCR()
-        EnableTilmers(True)
+        EnableTimers(True)
 
         If ComponentGridView.Rows.Count = 0 Then
             MsgBox("Profile should have at least one component")
@@ -182,7 +182,7 @@ Partial Public Class ComponentTestForm
         TabControlSettings.TabPages(2).Enabled = True
     End Sub
 
-    Private Sub EnableTilmers(ByVal enable As Boolean)
+    Private Sub EnableTimers(ByVal enable As Boolean)
         If enable = False Then
             _measureTimerWasEnabled = measureTimer.Enabled
             _readTimerWasEnabled = readTimer.Enabled
@@ -312,7 +312,7 @@ Partial Public Class ComponentTestForm
         End If
     End Sub
 
-    Private Sub tylMIMeasureSetup_Paint(sender As Object, e As PaintEventArgs) Handles tylMIMeasureSetup.Paint
+    Private Sub tlyMIMeasureSetup_Paint(sender As Object, e As PaintEventArgs) Handles tlyMIMeasureSetup.Paint
 
     End Sub
     '
@@ -573,7 +573,7 @@ Partial Public Class ComponentTestForm
     Private Sub lbGUIVersion_Click(sender As Object, e As EventArgs) Handles lbGUIVersion.Click
     End Sub
 
-    Private Function IsCurrenComponentSaved() As Boolean
+    Private Function IsCurrentComponentSaved() As Boolean
         If ComponentGridView.Rows.Count = 0 Then
             Return True
         End If

@@ -503,7 +503,7 @@ Partial Public Class ComponentTestForm
                     Dim d_Vf = _lcrInterface.ForwardVoltage()
                     Dim d_If = _lcrInterface.ForwardCurrent()
                     Dim d_Vr = _lcrInterface.ReverseVoltage()
-                    Dim d_Ir = _lcrInterface.ReverceCurrent()
+                    Dim d_Ir = _lcrInterface.ReverseCurrent()
                     Dim d_I As Single = 0
                     Dim d_Ir_I As Single = 0
                     Dim d_Vforv = d_Vf

@@ -4,7 +4,7 @@ Partial Class ComponentTestForm
     Friend WithEvents TableLayoutPanelMainForm As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents tabDataView As System.Windows.Forms.TabControl
     Friend WithEvents TabPageLCRZDataView As System.Windows.Forms.TabPage
-    Friend WithEvents LabelOpenCaliration As System.Windows.Forms.Label
+    Friend WithEvents LabelOpenCalibration As System.Windows.Forms.Label
     Friend WithEvents LabelTimeout As System.Windows.Forms.Label
     Friend WithEvents LabelSound As System.Windows.Forms.Label
     Friend WithEvents LabelDisplay As System.Windows.Forms.Label

@@ -120,7 +120,7 @@ Partial Public Class ComponentTestForm
             _lcrInterface.SYSInfo_SetSound(CUInt(cbSound.SelectedIndex))
             cbDisplayMode.SelectedIndex = My.Settings.LCR_SysInfo_Lhand
             _lcrInterface.SYSInfo_SetDisplayMode(CUInt(cbDisplayMode.SelectedIndex))
-            UpdateSystenSettingLCR()
+            UpdateSystemSettingLCR()
         Catch ex As Exception
             ' Only the display mode is resent to the meter here. Contrast and sound fall back to
             ' index 0 on screen only.
@@ -128,7 +128,7 @@ Partial Public Class ComponentTestForm
             cbSound.SelectedIndex = 0
             cbDisplayMode.SelectedIndex = 0
             _lcrInterface.SYSInfo_SetDisplayMode(CUInt(cbDisplayMode.SelectedIndex))
-            UpdateSystenSettingLCR()
+            UpdateSystemSettingLCR()
         End Try
     End Sub
     Private Sub frmLCR_DBG_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -312,13 +312,13 @@ Partial Public Class ComponentTestForm
         creatingMidProfile = False
 
         GUI_PassValue = ""
-        EnableTilmers(False)
+        EnableTimers(False)
         _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)
         _lcrInterface.GUI_SyncWith_LCR()
         _lcrInterface.UpdateDisplayLCR()
         _lcrInterface.GUI_SyncWith_LCR()
 
-        EnableTilmers(True)
+        EnableTimers(True)
         GUI_PassValue = ""
         m_mid_dataTable.Clear()
         doUpdateDataView = False
@@ -353,7 +353,7 @@ Partial Public Class ComponentTestForm
                     Dim pcbFile As String
                     pcbFile = fileBrowser.FileName.Replace(".prf", ".jpg")
                     If File.Exists(pcbFile) Then
-                        fGraphicInterface.LoadPCBImmageTemplate(pcbFile)
+                        fGraphicInterface.LoadPCBImageTemplate(pcbFile)
                         fGraphicInterface.Show()
                         pcbFile = fileBrowser.FileName.Replace(".prf", ".bin")
                         fGraphicInterface.loadTestPoints(pcbFile)
@@ -433,7 +433,7 @@ Partial Public Class ComponentTestForm
 
     Private Sub btSaveProfile_Click(sender As Object, e As EventArgs) Handles btSaveProfile.Click
         ' start save procedure.
-        If Not IsCurrenComponentSaved() Then
+        If Not IsCurrentComponentSaved() Then
             Exit Sub
         End If
         initialRawCount = ComponentGridView.Rows.Count
@@ -472,7 +472,7 @@ Partial Public Class ComponentTestForm
                 pcbFile = fileBrowser.FileName.Replace(".prf", ".jpg")
                 If useVisualProfile Then
                     ' save pcb immage template
-                    fGraphicInterface.SavePCBImmageTemplate(pcbFile)
+                    fGraphicInterface.SavePCBImageTemplate(pcbFile)
                     ' save test points
                     pcbFile = fileBrowser.FileName.Replace(".prf", ".bin")
                     fGraphicInterface.saveTestPoints(pcbFile)

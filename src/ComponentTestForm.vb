@@ -105,7 +105,7 @@ Partial Public Class ComponentTestForm
     Private m_ref_voltage As String 'Sort reference voltage
     Private m_ref_tol As String
     Private m_ref_designator As String 'Sort reference component designator
-    Private m_datetine As DateTime
+    Private m_datetime As DateTime
 
 
     Private tableRowIndex As Integer

@@ -124,7 +124,7 @@ Module LCR_Const
 
 
     'measurement parameter index
-    Public Const MSM_PARAM_MEASUREMENT_TYPE = &H7UI
+    Public Const MSM_PARAMETER_MEASUREMENT_TYPE = &H7UI
     ''' <summary>
     ''' The parameter masks use the same bits as the setup masks up to bit 22, but bits 23 to 25
     ''' hold device status here instead of the continuity threshold.

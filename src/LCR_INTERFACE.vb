@@ -115,7 +115,7 @@ Public Class LCR_INTERFACE
     Public Function ReverseVoltage() As Single
         Return cil.ReverseVoltage
     End Function
-    Public Function ReverceCurrent() As Single
+    Public Function ReverseCurrent() As Single
         Return cil.ReverseCurrent
     End Function
 
@@ -455,7 +455,7 @@ Public Class LCR_INTERFACE
     End Function
 
     Public Function Parameters_MeasurementType() As Integer
-        Return cil.GetMeasurementParameter(MSM_PARAM_MEASUREMENT_TYPE)
+        Return cil.GetMeasurementParameter(MSM_PARAMETER_MEASUREMENT_TYPE)
     End Function
 
     Public Function Parameters_PrimaryType() As Integer

@@ -36,14 +36,14 @@ Partial Class frmGraphicInterface
         Me.lbTestStat = New System.Windows.Forms.Label()
         Me.lbDUT_Tol = New System.Windows.Forms.Label()
         Me.btPauseTest = New System.Windows.Forms.Button()
-        Me.panPboxHoldedr = New System.Windows.Forms.Panel()
+        Me.panPboxHolder = New System.Windows.Forms.Panel()
         Me.picPcbIm = New System.Windows.Forms.PictureBox()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.picZoomOut = New System.Windows.Forms.PictureBox()
         Me.TableLayoutPanel2.SuspendLayout()
         Me.Panel2.SuspendLayout()
         CType(Me.picLCR, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.panPboxHoldedr.SuspendLayout()
+        Me.panPboxHolder.SuspendLayout()
         CType(Me.picPcbIm, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel1.SuspendLayout()
         CType(Me.picZoomOut, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -275,15 +275,15 @@ Partial Class frmGraphicInterface
         Me.btPauseTest.Text = "Pause MI Test"
         Me.btPauseTest.UseVisualStyleBackColor = True
         '
-        'panPboxHoldedr
+        'panPboxHolder
         '
-        Me.panPboxHoldedr.AutoScroll = True
-        Me.panPboxHoldedr.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
-        Me.panPboxHoldedr.Controls.Add(Me.picPcbIm)
-        Me.panPboxHoldedr.Location = New System.Drawing.Point(339, 10)
-        Me.panPboxHoldedr.Name = "panPboxHoldedr"
-        Me.panPboxHoldedr.Size = New System.Drawing.Size(1069, 717)
-        Me.panPboxHoldedr.TabIndex = 3
+        Me.panPboxHolder.AutoScroll = True
+        Me.panPboxHolder.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.panPboxHolder.Controls.Add(Me.picPcbIm)
+        Me.panPboxHolder.Location = New System.Drawing.Point(339, 10)
+        Me.panPboxHolder.Name = "panPboxHolder"
+        Me.panPboxHolder.Size = New System.Drawing.Size(1069, 717)
+        Me.panPboxHolder.TabIndex = 3
         '
         'picPcbIm
         '
@@ -325,7 +325,7 @@ Partial Class frmGraphicInterface
         Me.ClientSize = New System.Drawing.Size(1415, 733)
         Me.Controls.Add(Me.TableLayoutPanel2)
         Me.Controls.Add(Me.Panel1)
-        Me.Controls.Add(Me.panPboxHoldedr)
+        Me.Controls.Add(Me.panPboxHolder)
         Me.DoubleBuffered = True
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
@@ -336,7 +336,7 @@ Partial Class frmGraphicInterface
         Me.TableLayoutPanel2.PerformLayout()
         Me.Panel2.ResumeLayout(False)
         CType(Me.picLCR, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.panPboxHoldedr.ResumeLayout(False)
+        Me.panPboxHolder.ResumeLayout(False)
         CType(Me.picPcbIm, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1.ResumeLayout(False)
         CType(Me.picZoomOut, System.ComponentModel.ISupportInitialize).EndInit()
@@ -346,7 +346,7 @@ Partial Class frmGraphicInterface
 
     Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
     Friend WithEvents btAcceptSelection As Button
-    Friend WithEvents panPboxHoldedr As Panel
+    Friend WithEvents panPboxHolder As Panel
     Friend WithEvents picPcbIm As PictureBox
     Friend WithEvents Panel1 As Panel
     Friend WithEvents picZoomOut As PictureBox

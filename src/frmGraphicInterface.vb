@@ -37,7 +37,7 @@ Public Class frmGraphicInterface
 
     Private Sub frmGraphicInterface_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            panPboxHoldedr.AutoScrollPosition = New Point(255, 0)
+            panPboxHolder.AutoScrollPosition = New Point(255, 0)
             mouseDown = False
             p.numOfComponents = 0
             p.compIndxToDisplay = 0
@@ -84,7 +84,7 @@ Public Class frmGraphicInterface
         If p.compIndxToDisplay >= iRemoved And p.compIndxToDisplay > 0 Then
             p.compIndxToDisplay = p.compIndxToDisplay - 1
         End If
-        ' backupImg must already hold a photo from LoadPCBImmageTemplate. There is no Try here, so
+        ' backupImg must already hold a photo from LoadPCBImageTemplate. There is no Try here, so
         ' an exception reaches the caller.
         Dim replaced() As Image = {tmpImg, picPcbIm.Image, picZoomOut.Image}
         tmpImg = backupImg.Clone()
@@ -193,8 +193,8 @@ Public Class frmGraphicInterface
         p.componentAreaRect(p.numOfComponents - 1) = New Rectangle
         p.componentSecondAreaRect(p.numOfComponents - 1) = New Rectangle
         p.componentReference(p.numOfComponents - 1) = p.currentComponentReference
-        p.scrollValue(p.numOfComponents - 1) = panPboxHoldedr.AutoScrollPosition
-        p.scrollSecondValue(p.numOfComponents - 1) = panPboxHoldedr.AutoScrollPosition
+        p.scrollValue(p.numOfComponents - 1) = panPboxHolder.AutoScrollPosition
+        p.scrollSecondValue(p.numOfComponents - 1) = panPboxHolder.AutoScrollPosition
         p.zoomValue(p.numOfComponents - 1) = 1
 
         ' This clears any earlier drag, so SetFirstTp will not accept a rectangle drawn for
@@ -222,7 +222,7 @@ Public Class frmGraphicInterface
         Else
             p.compSelected = True
             p.componentAreaRect(p.compIndxToDisplay) = p.compRect
-            p.scrollValue(p.compIndxToDisplay) = panPboxHoldedr.AutoScrollPosition
+            p.scrollValue(p.compIndxToDisplay) = panPboxHolder.AutoScrollPosition
             drawComponentToDisplay()
         End If
     End Sub
@@ -232,7 +232,7 @@ Public Class frmGraphicInterface
         If p.compRect = New Rectangle Or Not p.compSelected Then
         Else
             p.componentSecondAreaRect(p.compIndxToDisplay) = p.compRect
-            p.scrollSecondValue(p.compIndxToDisplay) = panPboxHoldedr.AutoScrollPosition
+            p.scrollSecondValue(p.compIndxToDisplay) = panPboxHolder.AutoScrollPosition
             drawComponentToDisplay()
         End If
 
@@ -247,7 +247,7 @@ Public Class frmGraphicInterface
             ReleaseImages(replaced)
             If p.componentAreaRect(p.compIndxToDisplay) <> New Rectangle Then
                 DrawFilledRect(picPcbIm.Image, p.componentAreaRect(p.compIndxToDisplay), ORANGE_OPQ)
-                DrawReferencet(picPcbIm.Image, p.componentAreaRect(p.compIndxToDisplay), p.componentReference(p.compIndxToDisplay), Color.FromArgb(255, 255, 255, 255))
+                DrawReference(picPcbIm.Image, p.componentAreaRect(p.compIndxToDisplay), p.componentReference(p.compIndxToDisplay), Color.FromArgb(255, 255, 255, 255))
                 DrawCross(picZoomOut.Image, p.componentAreaRect(p.compIndxToDisplay), ORANGE_SOLID, ORANGE_SOLID)
             End If
             If p.componentSecondAreaRect(p.compIndxToDisplay) <> New Rectangle Then
@@ -273,7 +273,7 @@ Public Class frmGraphicInterface
             End If
             For i = 0 To p.numOfComponents - 1
                 DrawRect(picPcbIm.Image, p.componentAreaRect(i), ORANGE_SOLID, ORANGE_SOLID)
-                DrawReferencet(picPcbIm.Image, p.componentAreaRect(i), p.componentReference(i), Color.FromArgb(255, 255, 255, 255))
+                DrawReference(picPcbIm.Image, p.componentAreaRect(i), p.componentReference(i), Color.FromArgb(255, 255, 255, 255))
                 DrawRect(picZoomOut.Image, p.componentAreaRect(i), ORANGE_SOLID, ORANGE_SOLID)
                 DrawCross(picZoomOut.Image, p.componentAreaRect(i), ORANGE_SOLID, ORANGE_SOLID)
                 If p.componentSecondAreaRect(i) <> New Rectangle Then
@@ -314,7 +314,7 @@ Public Class frmGraphicInterface
                         sfillCol = GREEN_OPQ
                 End Select
                 DrawFilledRect(picPcbIm.Image, p.componentAreaRect(i), fillCol)
-                DrawReferencet(picPcbIm.Image, p.componentAreaRect(i), p.componentReference(i), Color.FromArgb(255, 255, 255, 255))
+                DrawReference(picPcbIm.Image, p.componentAreaRect(i), p.componentReference(i), Color.FromArgb(255, 255, 255, 255))
                 If p.componentSecondAreaRect(i) <> New Rectangle Then
                     DrawFilledRect(picPcbIm.Image, p.componentSecondAreaRect(i), sfillCol)
                 End If
@@ -358,7 +358,7 @@ Public Class frmGraphicInterface
             ' The picture box is sized to the loaded image size times the saved factor, and
             ' SizeMode Zoom scales the drawn marks with it.
             picPcbIm.Size = New Size(p.picWidth * p.zoomValue(p.compIndxToDisplay), p.picHeight * p.zoomValue(p.compIndxToDisplay))
-            panPboxHoldedr.AutoScrollPosition = p1
+            panPboxHolder.AutoScrollPosition = p1
 
             For i = 0 To p.numOfComponents - 1
                 Select Case p.testStatus(i)
@@ -373,10 +373,10 @@ Public Class frmGraphicInterface
                         sfillCol = GREEN_OPQ
                 End Select
                 DrawFilledRect(picPcbIm.Image, p.componentAreaRect(i), fillCol)
-                DrawReferencet(picPcbIm.Image, p.componentAreaRect(i), p.componentReference(i), Color.FromArgb(255, 255, 255, 255))
+                DrawReference(picPcbIm.Image, p.componentAreaRect(i), p.componentReference(i), Color.FromArgb(255, 255, 255, 255))
                 If p.componentSecondAreaRect(i) <> New Rectangle Then
                     DrawFilledRect(picPcbIm.Image, p.componentSecondAreaRect(i), sfillCol)
-                    DrawReferencet(picPcbIm.Image, p.componentSecondAreaRect(i), p.componentReference(i), Color.FromArgb(255, 255, 255, 255))
+                    DrawReference(picPcbIm.Image, p.componentSecondAreaRect(i), p.componentReference(i), Color.FromArgb(255, 255, 255, 255))
                 End If
                 If p.compIndxToDisplay = i Then
                     DrawRect(picPcbIm.Image, p.componentAreaRect(i), ORANGE_SOLID, ORANGE_SOLID)
@@ -397,7 +397,7 @@ Public Class frmGraphicInterface
         End Try
     End Sub
 
-    Public Sub LoadPCBImmageTemplate(pcbImFile As String)
+    Public Sub LoadPCBImageTemplate(pcbImFile As String)
         Try
             Dim replaced() As Image = {tmpImg, backupImg, picPcbIm.Image, picZoomOut.Image}
             tmpImg = New Bitmap(Image.FromFile(pcbImFile))
@@ -425,7 +425,7 @@ Public Class frmGraphicInterface
         End Try
     End Sub
 
-    Public Sub SavePCBImmageTemplate(pcbImFile As String)
+    Public Sub SavePCBImageTemplate(pcbImFile As String)
         ' Saving is skipped when the target is the file the image was loaded from, because
         ' Image.FromFile keeps that file open.
         If imageFileName <> pcbImFile Then tmpImg.Save(pcbImFile)
@@ -439,8 +439,8 @@ Public Class frmGraphicInterface
             ' unzoomed image coordinates, then scaled by the new factor and offset back, so it
             ' stays put. With offset 100 and a factor going from 1 to 1.5: (100 + 535) / 1 = 635,
             ' then 635 × 1.5 − 535 ≈ 418.
-            x = Math.Abs((panPboxHoldedr.AutoScrollPosition.X - 535) / (p.zoomValue(p.compIndxToDisplay)))
-            y = Math.Abs((panPboxHoldedr.AutoScrollPosition.Y - 200) / (p.zoomValue(p.compIndxToDisplay)))
+            x = Math.Abs((panPboxHolder.AutoScrollPosition.X - 535) / (p.zoomValue(p.compIndxToDisplay)))
+            y = Math.Abs((panPboxHolder.AutoScrollPosition.Y - 200) / (p.zoomValue(p.compIndxToDisplay)))
             If zm = 1 Then
                 ' Zoom in applies only while the factor is at most 2, and zoom out only while it
                 ' is at least 0.1. Each step multiplies or divides by 1.5.
@@ -462,13 +462,13 @@ Public Class frmGraphicInterface
             End If
 
             picPcbIm.Size = New Size(p.picWidth * p.zoomValue(p.compIndxToDisplay), p.picHeight * p.zoomValue(p.compIndxToDisplay))
-            panPboxHoldedr.AutoScrollPosition = New Point(x * p.zoomValue(p.compIndxToDisplay) - 535, y * p.zoomValue(p.compIndxToDisplay) - 200)
+            panPboxHolder.AutoScrollPosition = New Point(x * p.zoomValue(p.compIndxToDisplay) - 535, y * p.zoomValue(p.compIndxToDisplay) - 200)
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Sub DrawReferencet(img As Image, rect As Rectangle, ref As String, col As Color)
+    Private Sub DrawReference(img As Image, rect As Rectangle, ref As String, col As Color)
         Dim b As New SolidBrush(col)
         Dim font As New Font("Calibri", 18, FontStyle.Bold)
         Dim g As Graphics = Graphics.FromImage(img)
@@ -598,8 +598,8 @@ Public Class frmGraphicInterface
                 yDelta = m_PanStartPoint.Y - e.Y
                 ' The getter is negative, so subtracting it adds the drag delta to the current
                 ' positive offset.
-                Me.panPboxHoldedr.AutoScrollPosition = New Point(xDelta - Me.panPboxHoldedr.AutoScrollPosition.X,
-                    yDelta - Me.panPboxHoldedr.AutoScrollPosition.Y)
+                Me.panPboxHolder.AutoScrollPosition = New Point(xDelta - Me.panPboxHolder.AutoScrollPosition.X,
+                    yDelta - Me.panPboxHolder.AutoScrollPosition.Y)
                 picPcbIm.Refresh()
                 Exit Sub
             End If
@@ -658,12 +658,12 @@ Public Class frmGraphicInterface
         drawAllComponents()
     End Sub
 
-    Private Sub panPboxHoldedr_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles panPboxHoldedr.MouseEnter
+    Private Sub panPboxHolder_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles panPboxHolder.MouseEnter
         ' The panel needs focus to receive mouse wheel scrolling.
-        Me.panPboxHoldedr.Focus()
+        Me.panPboxHolder.Focus()
     End Sub
 
-    Private Sub panPboxHoldedr_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles panPboxHoldedr.MouseMove
+    Private Sub panPboxHolder_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles panPboxHolder.MouseMove
     End Sub
 
     Private Sub btAddSecondTestPoint_Click(sender As Object, e As EventArgs) Handles btAddSecondTestPoint.Click
@@ -779,7 +779,7 @@ Public Class frmGraphicInterface
         If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True
     End Sub
 
-    Private Sub panPboxHoldedr_Paint(sender As Object, e As PaintEventArgs) Handles panPboxHoldedr.Paint
+    Private Sub panPboxHolder_Paint(sender As Object, e As PaintEventArgs) Handles panPboxHolder.Paint
 
     End Sub
 

@@ -295,7 +295,7 @@ Namespace Global.LCR_CIL
             PrimaryValue = CSng(Math.Min(primary, OVER_RANGE))
             SecondaryValue = CSng(secondary)
 
-            Dim parameter As UInt32 = SetField(0, MSM_PARAM_MEASUREMENT_TYPE, type)
+            Dim parameter As UInt32 = SetField(0, MSM_PARAMETER_MEASUREMENT_TYPE, type)
             parameter = SetField(parameter, MSM_PARAMETER_PRIMARY_TYPE, primaryType)
             parameter = SetField(parameter, MSM_PARAMETER_CIRCUIT_SETTING, circuit)
             parameter = SetField(parameter, MSM_PARAMETER_SECONDARY_SETTING, secondaryType)
@@ -329,7 +329,7 @@ Namespace Global.LCR_CIL
             ForwardCurrent = CSng(forwardUa)
             ReverseVoltage = CSng(reverseMv)
             ReverseCurrent = CSng(reverseUa)
-            measurementParameter = SetField(0, MSM_PARAM_MEASUREMENT_TYPE, 3)
+            measurementParameter = SetField(0, MSM_PARAMETER_MEASUREMENT_TYPE, 3)
         End Sub
     End Class
 

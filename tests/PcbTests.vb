@@ -67,10 +67,10 @@ Public Class PcbTests
         Assert.Throws(Of ArgumentException)(Function() shown.Width, "the copy a redraw replaced is freed")
         pcb.btZoomOut.PerformClick()
         Assert.AreEqual(1600, pcb.picPcbIm.Width)
-        Dim before As Point = pcb.panPboxHoldedr.AutoScrollPosition
+        Dim before As Point = pcb.panPboxHolder.AutoScrollPosition
         Mouse("OnMouseDown", MouseButtons.Right, 300, 300)
         Mouse("OnMouseMove", MouseButtons.Right, 250, 280)
-        Assert.AreNotEqual(before, pcb.panPboxHoldedr.AutoScrollPosition)
+        Assert.AreNotEqual(before, pcb.panPboxHolder.AutoScrollPosition)
 
         Dim profile As String = Path.Combine(folder, "pcb.prf")
         Dialogs.Answer(profile)
