@@ -48,6 +48,6 @@ Partial Class ComponentTestForm
     Friend WithEvents tlyMIConfig As TableLayoutPanel
     Friend WithEvents lbMIMeasureSetup As Label
     Friend WithEvents tlyMIMeasureSetup As TableLayoutPanel
-    Friend WithEvents ButtonImportMIConfigs As Button
-    Friend WithEvents Label1 As Label
+    Friend WithEvents btOpenProfile As Button
+    Friend WithEvents lbMITestVoltage As Label
 End Class

@@ -105,7 +105,7 @@ Partial Class ComponentTestForm
         Me.cbSpeed = New System.Windows.Forms.ComboBox()
         Me.btSystemAutoset = New System.Windows.Forms.Button()
         Me.btDisplayOnOff = New System.Windows.Forms.Button()
-        Me.Button3 = New System.Windows.Forms.Button()
+        Me.btTestDisp = New System.Windows.Forms.Button()
         Me.tlyDeviceInfo = New System.Windows.Forms.TableLayoutPanel()
         Me.lbDeviceModel = New System.Windows.Forms.Label()
         Me.lbDeviceInfo = New System.Windows.Forms.Label()
@@ -120,11 +120,11 @@ Partial Class ComponentTestForm
         Me.tabPageMultipleID = New System.Windows.Forms.TabPage()
         Me.tlyMIConfig = New System.Windows.Forms.TableLayoutPanel()
         Me.lbMIMeasureSetup = New System.Windows.Forms.Label()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btTestAllComponents = New System.Windows.Forms.Button()
         Me.btTestSelectedComp = New System.Windows.Forms.Button()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
-        Me.btNewItem = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btMIExport = New System.Windows.Forms.Button()
+        Me.btStopTest = New System.Windows.Forms.Button()
         Me.btClearTestResults = New System.Windows.Forms.Button()
         Me.tlyMIMeasureSetup = New System.Windows.Forms.TableLayoutPanel()
         Me.btAddComponent = New System.Windows.Forms.Button()
@@ -133,9 +133,9 @@ Partial Class ComponentTestForm
         Me.lbMITolerance = New System.Windows.Forms.Label()
         Me.txbMIStatus = New System.Windows.Forms.TextBox()
         Me.cbMITolerance = New System.Windows.Forms.ComboBox()
-        Me.ButtonImportMIConfigs = New System.Windows.Forms.Button()
+        Me.btOpenProfile = New System.Windows.Forms.Button()
         Me.lbMIInputNewR = New System.Windows.Forms.Label()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lbMITestVoltage = New System.Windows.Forms.Label()
         Me.lbMITestFreq = New System.Windows.Forms.Label()
         Me.cbMITestVoltage = New System.Windows.Forms.ComboBox()
         Me.cbMIFreq = New System.Windows.Forms.ComboBox()
@@ -1421,7 +1421,7 @@ Partial Class ComponentTestForm
         Me.tlySystemSetup.Controls.Add(Me.cbSpeed, 1, 6)
         Me.tlySystemSetup.Controls.Add(Me.btSystemAutoset, 2, 0)
         Me.tlySystemSetup.Controls.Add(Me.btDisplayOnOff, 2, 2)
-        Me.tlySystemSetup.Controls.Add(Me.Button3, 2, 3)
+        Me.tlySystemSetup.Controls.Add(Me.btTestDisp, 2, 3)
         Me.tlySystemSetup.Location = New System.Drawing.Point(3, 3)
         Me.tlySystemSetup.Name = "tlySystemSetup"
         Me.tlySystemSetup.RowCount = 7
@@ -1560,16 +1560,16 @@ Partial Class ComponentTestForm
         Me.btDisplayOnOff.Text = "Turn Display Off"
         Me.btDisplayOnOff.UseVisualStyleBackColor = True
         '
-        'Button3
+        'btTestDisp
         '
-        Me.Button3.Enabled = False
-        Me.Button3.Location = New System.Drawing.Point(229, 85)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(145, 20)
-        Me.Button3.TabIndex = 36
-        Me.Button3.Text = "btTestDisp"
-        Me.Button3.UseVisualStyleBackColor = True
-        Me.Button3.Visible = False
+        Me.btTestDisp.Enabled = False
+        Me.btTestDisp.Location = New System.Drawing.Point(229, 85)
+        Me.btTestDisp.Name = "btTestDisp"
+        Me.btTestDisp.Size = New System.Drawing.Size(145, 20)
+        Me.btTestDisp.TabIndex = 36
+        Me.btTestDisp.Text = "btTestDisp"
+        Me.btTestDisp.UseVisualStyleBackColor = True
+        Me.btTestDisp.Visible = False
         '
         'tlyDeviceInfo
         '
@@ -1753,7 +1753,7 @@ Partial Class ComponentTestForm
         Me.tlyMIConfig.ColumnCount = 1
         Me.tlyMIConfig.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.tlyMIConfig.Controls.Add(Me.lbMIMeasureSetup, 0, 0)
-        Me.tlyMIConfig.Controls.Add(Me.Button2, 0, 2)
+        Me.tlyMIConfig.Controls.Add(Me.btTestAllComponents, 0, 2)
         Me.tlyMIConfig.Controls.Add(Me.btTestSelectedComp, 0, 3)
         Me.tlyMIConfig.Controls.Add(Me.TableLayoutPanel1, 0, 4)
         Me.tlyMIConfig.Controls.Add(Me.tlyMIMeasureSetup, 0, 1)
@@ -1784,17 +1784,17 @@ Partial Class ComponentTestForm
         Me.lbMIMeasureSetup.TabIndex = 21
         Me.lbMIMeasureSetup.Text = "Multiple Identification  Setup"
         '
-        'Button2
+        'btTestAllComponents
         '
-        Me.Button2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.btTestAllComponents.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.Button2.Location = New System.Drawing.Point(0, 384)
-        Me.Button2.Margin = New System.Windows.Forms.Padding(0)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(386, 44)
-        Me.Button2.TabIndex = 43
-        Me.Button2.Text = "Test All Components"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btTestAllComponents.Location = New System.Drawing.Point(0, 384)
+        Me.btTestAllComponents.Margin = New System.Windows.Forms.Padding(0)
+        Me.btTestAllComponents.Name = "btTestAllComponents"
+        Me.btTestAllComponents.Size = New System.Drawing.Size(386, 44)
+        Me.btTestAllComponents.TabIndex = 43
+        Me.btTestAllComponents.Text = "Test All Components"
+        Me.btTestAllComponents.UseVisualStyleBackColor = True
         '
         'btTestSelectedComp
         '
@@ -1816,8 +1816,8 @@ Partial Class ComponentTestForm
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
-        Me.TableLayoutPanel1.Controls.Add(Me.btNewItem, 2, 0)
-        Me.TableLayoutPanel1.Controls.Add(Me.Button1, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.btMIExport, 2, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.btStopTest, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.btClearTestResults, 1, 0)
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(3, 475)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
@@ -1826,29 +1826,29 @@ Partial Class ComponentTestForm
         Me.TableLayoutPanel1.Size = New System.Drawing.Size(380, 30)
         Me.TableLayoutPanel1.TabIndex = 48
         '
-        'btNewItem
+        'btMIExport
         '
-        Me.btNewItem.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.btMIExport.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.btNewItem.Location = New System.Drawing.Point(252, 0)
-        Me.btNewItem.Margin = New System.Windows.Forms.Padding(0)
-        Me.btNewItem.Name = "btNewItem"
-        Me.btNewItem.Size = New System.Drawing.Size(128, 30)
-        Me.btNewItem.TabIndex = 0
-        Me.btNewItem.Text = "Export"
-        Me.btNewItem.UseVisualStyleBackColor = True
+        Me.btMIExport.Location = New System.Drawing.Point(252, 0)
+        Me.btMIExport.Margin = New System.Windows.Forms.Padding(0)
+        Me.btMIExport.Name = "btMIExport"
+        Me.btMIExport.Size = New System.Drawing.Size(128, 30)
+        Me.btMIExport.TabIndex = 0
+        Me.btMIExport.Text = "Export"
+        Me.btMIExport.UseVisualStyleBackColor = True
         '
-        'Button1
+        'btStopTest
         '
-        Me.Button1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.btStopTest.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(0, 0)
-        Me.Button1.Margin = New System.Windows.Forms.Padding(0)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(126, 30)
-        Me.Button1.TabIndex = 46
-        Me.Button1.Text = "Stop"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btStopTest.Location = New System.Drawing.Point(0, 0)
+        Me.btStopTest.Margin = New System.Windows.Forms.Padding(0)
+        Me.btStopTest.Name = "btStopTest"
+        Me.btStopTest.Size = New System.Drawing.Size(126, 30)
+        Me.btStopTest.TabIndex = 46
+        Me.btStopTest.Text = "Stop"
+        Me.btStopTest.UseVisualStyleBackColor = True
         '
         'btClearTestResults
         '
@@ -1876,9 +1876,9 @@ Partial Class ComponentTestForm
         Me.tlyMIMeasureSetup.Controls.Add(Me.lbMITolerance, 0, 9)
         Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIStatus, 2, 4)
         Me.tlyMIMeasureSetup.Controls.Add(Me.cbMITolerance, 1, 9)
-        Me.tlyMIMeasureSetup.Controls.Add(Me.ButtonImportMIConfigs, 1, 0)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btOpenProfile, 1, 0)
         Me.tlyMIMeasureSetup.Controls.Add(Me.lbMIInputNewR, 0, 6)
-        Me.tlyMIMeasureSetup.Controls.Add(Me.Label1, 0, 5)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMITestVoltage, 0, 5)
         Me.tlyMIMeasureSetup.Controls.Add(Me.lbMITestFreq, 0, 4)
         Me.tlyMIMeasureSetup.Controls.Add(Me.cbMITestVoltage, 1, 5)
         Me.tlyMIMeasureSetup.Controls.Add(Me.cbMIFreq, 1, 4)
@@ -1992,17 +1992,17 @@ Partial Class ComponentTestForm
         Me.cbMITolerance.Size = New System.Drawing.Size(121, 24)
         Me.cbMITolerance.TabIndex = 34
         '
-        'ButtonImportMIConfigs
+        'btOpenProfile
         '
-        Me.ButtonImportMIConfigs.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.btOpenProfile.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.ButtonImportMIConfigs.Location = New System.Drawing.Point(126, 0)
-        Me.ButtonImportMIConfigs.Margin = New System.Windows.Forms.Padding(0)
-        Me.ButtonImportMIConfigs.Name = "ButtonImportMIConfigs"
-        Me.ButtonImportMIConfigs.Size = New System.Drawing.Size(127, 29)
-        Me.ButtonImportMIConfigs.TabIndex = 16
-        Me.ButtonImportMIConfigs.Text = "Open Profile"
-        Me.ButtonImportMIConfigs.UseVisualStyleBackColor = True
+        Me.btOpenProfile.Location = New System.Drawing.Point(126, 0)
+        Me.btOpenProfile.Margin = New System.Windows.Forms.Padding(0)
+        Me.btOpenProfile.Name = "btOpenProfile"
+        Me.btOpenProfile.Size = New System.Drawing.Size(127, 29)
+        Me.btOpenProfile.TabIndex = 16
+        Me.btOpenProfile.Text = "Open Profile"
+        Me.btOpenProfile.UseVisualStyleBackColor = True
         '
         'lbMIInputNewR
         '
@@ -2016,17 +2016,17 @@ Partial Class ComponentTestForm
         Me.lbMIInputNewR.Text = "Input Ref. R Value"
         Me.lbMIInputNewR.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'Label1
+        'lbMITestVoltage
         '
-        Me.Label1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.lbMITestVoltage.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(3, 119)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(120, 29)
-        Me.Label1.TabIndex = 42
-        Me.Label1.Text = "Test Voltage"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lbMITestVoltage.AutoSize = True
+        Me.lbMITestVoltage.Location = New System.Drawing.Point(3, 119)
+        Me.lbMITestVoltage.Name = "lbMITestVoltage"
+        Me.lbMITestVoltage.Size = New System.Drawing.Size(120, 29)
+        Me.lbMITestVoltage.TabIndex = 42
+        Me.lbMITestVoltage.Text = "Test Voltage"
+        Me.lbMITestVoltage.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lbMITestFreq
         '

@@ -450,7 +450,7 @@ FINISH_TEST:
     Private Sub lbMultipleIDLogging_Click(sender As Object, e As EventArgs) Handles lbMultipleIDLogging.Click
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub btStopTest_Click(sender As Object, e As EventArgs) Handles btStopTest.Click
         mcidTestFlag = False
         GUI_Message = "STOP MI TEST"
         GUI_Message_timer = 4

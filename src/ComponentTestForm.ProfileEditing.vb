@@ -214,7 +214,7 @@ Partial Public Class ComponentTestForm
         End Try
     End Sub
 
-    Private Sub dgvLCRZ_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles ComponentGridView.RowEnter
+    Private Sub ComponentGridView_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles ComponentGridView.RowEnter
 
     End Sub
 
@@ -593,12 +593,12 @@ Partial Public Class ComponentTestForm
             btAddComponent.Enabled = True
             btMIPrevComp.Enabled = True
             btDeleteItem.Enabled = True
-            Button2.Enabled = True
+            btTestAllComponents.Enabled = True
             btTestSelectedComp.Enabled = True
-            Button1.Enabled = False
-            btNewItem.Enabled = True
+            btStopTest.Enabled = False
+            btMIExport.Enabled = True
             btClearTestResults.Enabled = True
-            Button1.Enabled = False
+            btStopTest.Enabled = False
             chbProfileLock.Checked = False
             MID_ToSaveComponent(True)
             btSaveComponent.Enabled = True
@@ -663,7 +663,7 @@ Partial Public Class ComponentTestForm
 
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub btTestAllComponents_Click(sender As Object, e As EventArgs) Handles btTestAllComponents.Click
         EnableTimers(False)
         _lcrInterface.MSMSetup_SetMeasurementType(MSMS_MEASUREMENT_TYPE_LCR)
         _lcrInterface.GUI_SyncWith_LCR()
@@ -695,10 +695,10 @@ Partial Public Class ComponentTestForm
         btAddComponent.Enabled = False
         btMIPrevComp.Enabled = False
         btDeleteItem.Enabled = False
-        Button2.Enabled = False
+        btTestAllComponents.Enabled = False
         btTestSelectedComp.Enabled = False
-        Button1.Enabled = True
-        btNewItem.Enabled = False
+        btStopTest.Enabled = True
+        btMIExport.Enabled = False
         btClearTestResults.Enabled = False
         btPause.Enabled = True
 
@@ -714,8 +714,8 @@ Partial Public Class ComponentTestForm
         measureTimer.Enabled = True
         readTimer.Enabled = True
 
-        Button1.Enabled = False
-        btNewItem.Enabled = True
+        btStopTest.Enabled = False
+        btMIExport.Enabled = True
         btClearTestResults.Enabled = True
         btPause.Enabled = False
 

@@ -157,10 +157,10 @@ Partial Public Class ComponentTestForm
         btAddComponent.Enabled = False
         btMIPrevComp.Enabled = False
         btDeleteItem.Enabled = False
-        Button2.Enabled = False
+        btTestAllComponents.Enabled = False
         btTestSelectedComp.Enabled = False
-        Button1.Enabled = True ' Stop button active
-        btNewItem.Enabled = False
+        btStopTest.Enabled = True ' Stop button active
+        btMIExport.Enabled = False
         btClearTestResults.Enabled = False
         btPause.Enabled = True
         GUI_PassValue = "" 'After each test reset test results
@@ -172,8 +172,8 @@ Partial Public Class ComponentTestForm
         autosetSystem()
         measureTimer.Enabled = True
         readTimer.Enabled = True
-        Button1.Enabled = False
-        btNewItem.Enabled = True
+        btStopTest.Enabled = False
+        btMIExport.Enabled = True
         btClearTestResults.Enabled = True
         btPause.Enabled = False
 
@@ -234,11 +234,11 @@ Partial Public Class ComponentTestForm
                     btAddComponent.Enabled = True
                     btMIPrevComp.Enabled = True
                     btDeleteItem.Enabled = True
-                    Button2.Enabled = True      ' SAVE BUTTON
+                    btTestAllComponents.Enabled = True
                     btTestSelectedComp.Enabled = True
-                    Button1.Enabled = False
-                    btNewItem.Enabled = True
-                    btNewItem.Enabled = False
+                    btStopTest.Enabled = False
+                    btMIExport.Enabled = True
+                    btMIExport.Enabled = False
 
                     fGraphicInterface.clearTestStatus()
                     fGraphicInterface.drawAllComponents()
@@ -464,13 +464,13 @@ Partial Public Class ComponentTestForm
                 btSaveComponent.Enabled = False
                 btPcbImage.Enabled = False
 
-                ButtonImportMIConfigs.Enabled = True
+                btOpenProfile.Enabled = True
 
                 _lcrInterface.UpdateDisplayLCR()
                 DrawScreen(picConfig)
                 Invalidate()
                 System.Windows.Forms.Application.DoEvents()
-                ButtonImportMIConfigs.Enabled = True
+                btOpenProfile.Enabled = True
                 TabControlSettings.TabPages(3).Enabled = True
 
             End If
@@ -497,7 +497,7 @@ Partial Public Class ComponentTestForm
     End Sub
 
 
-    Private Sub btTest_Click(sender As Object, e As EventArgs) Handles btPause.Click
+    Private Sub btPause_Click(sender As Object, e As EventArgs) Handles btPause.Click
         If btPause.Text = "Pause" Then
             btPause.Text = "Resume"
             pauseMITestFlag = True
@@ -514,7 +514,7 @@ Partial Public Class ComponentTestForm
         End If
     End Sub
 
-    Private Sub frmLCR_DBG_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub ComponentTestForm_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
     End Sub
 
@@ -523,10 +523,10 @@ Partial Public Class ComponentTestForm
         btMIPrevComp.Enabled = True
     End Sub
 
-    Private Sub dgvLCRZab_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles ComponentGridView.CellContentClick
+    Private Sub ComponentGridView_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles ComponentGridView.CellContentClick
     End Sub
 
-    Private Sub dgvLCRZab_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ComponentGridView.CellMouseClick
+    Private Sub ComponentGridView_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ComponentGridView.CellMouseClick
         ComponentGridView.ClearSelection()
         Try
             firstComponentToTest = ComponentGridView.CurrentRow.Index
@@ -563,7 +563,7 @@ Partial Public Class ComponentTestForm
         measureTimer.Enabled = True
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+    Private Sub btTestDisp_Click(sender As Object, e As EventArgs) Handles btTestDisp.Click
         _lcrInterface.MSMSetup_Refr()
     End Sub
 

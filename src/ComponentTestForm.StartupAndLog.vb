@@ -33,11 +33,11 @@ Partial Public Class ComponentTestForm
             btAddComponent.Enabled = False
             btMIPrevComp.Enabled = False
             btDeleteItem.Enabled = False
-            Button2.Enabled = False
+            btTestAllComponents.Enabled = False
 
             btTestSelectedComp.Enabled = False
-            Button1.Enabled = False
-            btNewItem.Enabled = False
+            btStopTest.Enabled = False
+            btMIExport.Enabled = False
             btClearTestResults.Enabled = False
 
             txbInputR.Enabled = False
@@ -131,7 +131,7 @@ Partial Public Class ComponentTestForm
             UpdateSystemSettingLCR()
         End Try
     End Sub
-    Private Sub frmLCR_DBG_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ComponentTestForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             m_log_dataTable = New DataTable()
             m_sort_dataTable = New DataTable()
@@ -156,11 +156,11 @@ Partial Public Class ComponentTestForm
             btAddComponent.Enabled = False
             btMIPrevComp.Enabled = False
             btDeleteItem.Enabled = False
-            Button2.Enabled = False
+            btTestAllComponents.Enabled = False
 
             btTestSelectedComp.Enabled = False
-            Button1.Enabled = False
-            btNewItem.Enabled = False
+            btStopTest.Enabled = False
+            btMIExport.Enabled = False
             btClearTestResults.Enabled = False
 
             txbInputR.Enabled = False
@@ -250,7 +250,7 @@ Partial Public Class ComponentTestForm
         End If
 
     End Sub
-    Private Sub frmLCR_DBG_Close(sender As Object, e As EventArgs) Handles Me.Closed
+    Private Sub ComponentTestForm_Closed(sender As Object, e As EventArgs) Handles Me.Closed
         Try
             ' Settings are saved before disconnecting. An exception from either step is only
             ' shown.

@@ -240,7 +240,7 @@ Partial Public Class ComponentTestForm
         End Try
 
     End Sub
-    Private Sub btNewItem_Click(sender As Object, e As EventArgs) Handles btNewItem.Click
+    Private Sub btMIExport_Click(sender As Object, e As EventArgs) Handles btMIExport.Click
 
         GUI_Message_timer = 0
         GUI_ScreenBackgroundTout = 0
@@ -299,7 +299,7 @@ Partial Public Class ComponentTestForm
 
     End Sub
 
-    Private Sub ButtonImportMIConfigs_Click(sender As Object, e As EventArgs) Handles ButtonImportMIConfigs.Click
+    Private Sub btOpenProfile_Click(sender As Object, e As EventArgs) Handles btOpenProfile.Click
         ' import MI settings
 
         If creatingMidProfile Then
@@ -370,10 +370,10 @@ Partial Public Class ComponentTestForm
                         btAddComponent.Enabled = True
                         btMIPrevComp.Enabled = True
                         btDeleteItem.Enabled = True
-                        Button2.Enabled = True  'edit row.
+                        btTestAllComponents.Enabled = True
                         btTestSelectedComp.Enabled = True
-                        Button1.Enabled = False 'reset row.
-                        btNewItem.Enabled = True
+                        btStopTest.Enabled = False
+                        btMIExport.Enabled = True
                         btClearTestResults.Enabled = True
                         btSaveProfile.Enabled = False
                         cbMIPrimary.Enabled = False
@@ -538,10 +538,10 @@ Partial Public Class ComponentTestForm
                     btAddComponent.Enabled = True
                     btMIPrevComp.Enabled = True
                     btDeleteItem.Enabled = True
-                    Button2.Enabled = True  'edit row.
+                    btTestAllComponents.Enabled = True
                     btTestSelectedComp.Enabled = True
-                    Button1.Enabled = False 'reset row.
-                    btNewItem.Enabled = True
+                    btStopTest.Enabled = False
+                    btMIExport.Enabled = True
                     btClearTestResults.Enabled = True
                 End If
             End If
@@ -604,12 +604,12 @@ Partial Public Class ComponentTestForm
                 btAddComponent.Enabled = True
                 btMIPrevComp.Enabled = False
                 btDeleteItem.Enabled = False
-                Button2.Enabled = False  'edit row.
+                btTestAllComponents.Enabled = False
                 btTestSelectedComp.Enabled = False
-                Button1.Enabled = True 'reset row.
-                btNewItem.Enabled = False
+                btStopTest.Enabled = True
+                btMIExport.Enabled = False
                 btClearTestResults.Enabled = False
-                Button1.Enabled = False
+                btStopTest.Enabled = False
 
                 txbMIComponent.Text = ""
                 txbMIInputR.Text = ""
@@ -732,7 +732,7 @@ Partial Public Class ComponentTestForm
         End If
     End Sub
 
-    Private Sub frmLCR_DBG_MouseClick(sender As Object, e As MouseEventArgs) Handles Me.MouseClick
+    Private Sub ComponentTestForm_MouseClick(sender As Object, e As MouseEventArgs) Handles Me.MouseClick
         _lcrInterface.GetPrimaryAndSecondaryValue2()
         DrawScreen(picConfig)
         Return

@@ -23,7 +23,7 @@ Partial Public Class ComponentTestForm
     Friend WithEvents cbMIFreq As ComboBox
     Friend WithEvents cbMIPrimary As ComboBox
     Friend WithEvents txbMIComponent As TextBox
-    Friend WithEvents btNewItem As Button
+    Friend WithEvents btMIExport As Button
     Friend WithEvents btAddComponent As Button
     Friend WithEvents cbMITolerance As ComboBox
     Friend WithEvents lbMITolerance As Label
@@ -37,7 +37,7 @@ Partial Public Class ComponentTestForm
     Friend WithEvents btNewProfile As Button
     Friend WithEvents btHold As Button
     Friend WithEvents ComponentGridView As DataGridView
-    Friend WithEvents Button1 As Button
+    Friend WithEvents btStopTest As Button
     Friend WithEvents btStartStopRecording As Button
     Friend WithEvents btDeleteItem As Button
     Friend WithEvents btSaveProfile As Button
@@ -49,13 +49,13 @@ Partial Public Class ComponentTestForm
     Friend WithEvents lbDeviceModel As Label
     Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
     Friend WithEvents btClearTestResults As Button
-    Friend WithEvents Button2 As Button
+    Friend WithEvents btTestAllComponents As Button
     Friend WithEvents btPcbImage As Button
     Friend WithEvents chbProfileLock As CheckBox
     Friend WithEvents btSaveComponent As Button
     Friend WithEvents btPause As Button
     Friend WithEvents lbStatus As Label
-    Friend WithEvents Button3 As Button
+    Friend WithEvents btTestDisp As Button
 
     ''' <summary>
     ''' An unsigned 32-bit field, so it can hold up to 32 separate bit flags.

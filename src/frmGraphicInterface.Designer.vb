@@ -25,12 +25,12 @@ Partial Class frmGraphicInterface
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
         Me.lbDutValue = New System.Windows.Forms.Label()
         Me.btAcceptSelection = New System.Windows.Forms.Button()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btReturn = New System.Windows.Forms.Button()
         Me.lbComponentPrompt = New System.Windows.Forms.Label()
         Me.btAddSecondTestPoint = New System.Windows.Forms.Button()
         Me.btZoomIn = New System.Windows.Forms.Button()
         Me.btZoomOut = New System.Windows.Forms.Button()
-        Me.btTest = New System.Windows.Forms.Button()
+        Me.btStopTest = New System.Windows.Forms.Button()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.picLCR = New System.Windows.Forms.PictureBox()
         Me.lbTestStat = New System.Windows.Forms.Label()
@@ -59,12 +59,12 @@ Partial Class frmGraphicInterface
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel2.Controls.Add(Me.lbDutValue, 0, 5)
         Me.TableLayoutPanel2.Controls.Add(Me.btAcceptSelection, 0, 0)
-        Me.TableLayoutPanel2.Controls.Add(Me.Button2, 0, 2)
+        Me.TableLayoutPanel2.Controls.Add(Me.btReturn, 0, 2)
         Me.TableLayoutPanel2.Controls.Add(Me.lbComponentPrompt, 0, 4)
         Me.TableLayoutPanel2.Controls.Add(Me.btAddSecondTestPoint, 1, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.btZoomIn, 0, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.btZoomOut, 1, 1)
-        Me.TableLayoutPanel2.Controls.Add(Me.btTest, 0, 3)
+        Me.TableLayoutPanel2.Controls.Add(Me.btStopTest, 0, 3)
         Me.TableLayoutPanel2.Controls.Add(Me.Panel2, 0, 8)
         Me.TableLayoutPanel2.Controls.Add(Me.lbTestStat, 0, 7)
         Me.TableLayoutPanel2.Controls.Add(Me.lbDUT_Tol, 0, 6)
@@ -119,19 +119,19 @@ Partial Class frmGraphicInterface
         Me.btAcceptSelection.Text = "Accept 1st Test Point"
         Me.btAcceptSelection.UseVisualStyleBackColor = False
         '
-        'Button2
+        'btReturn
         '
-        Me.Button2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.btReturn.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TableLayoutPanel2.SetColumnSpan(Me.Button2, 2)
-        Me.Button2.Location = New System.Drawing.Point(0, 88)
-        Me.Button2.Margin = New System.Windows.Forms.Padding(0)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(323, 44)
-        Me.Button2.TabIndex = 1
-        Me.Button2.Text = "Return to LCR Data Logger"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.TableLayoutPanel2.SetColumnSpan(Me.btReturn, 2)
+        Me.btReturn.Location = New System.Drawing.Point(0, 88)
+        Me.btReturn.Margin = New System.Windows.Forms.Padding(0)
+        Me.btReturn.Name = "btReturn"
+        Me.btReturn.Size = New System.Drawing.Size(323, 44)
+        Me.btReturn.TabIndex = 1
+        Me.btReturn.Text = "Return to LCR Data Logger"
+        Me.btReturn.UseVisualStyleBackColor = True
         '
         'lbComponentPrompt
         '
@@ -192,17 +192,17 @@ Partial Class frmGraphicInterface
         Me.btZoomOut.Text = "Zoom Out"
         Me.btZoomOut.UseVisualStyleBackColor = True
         '
-        'btTest
+        'btStopTest
         '
-        Me.btTest.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.btStopTest.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btTest.Location = New System.Drawing.Point(3, 135)
-        Me.btTest.Name = "btTest"
-        Me.btTest.Size = New System.Drawing.Size(155, 38)
-        Me.btTest.TabIndex = 6
-        Me.btTest.Text = "Stop MI Test"
-        Me.btTest.UseVisualStyleBackColor = True
+        Me.btStopTest.Location = New System.Drawing.Point(3, 135)
+        Me.btStopTest.Name = "btStopTest"
+        Me.btStopTest.Size = New System.Drawing.Size(155, 38)
+        Me.btStopTest.TabIndex = 6
+        Me.btStopTest.Text = "Stop MI Test"
+        Me.btStopTest.UseVisualStyleBackColor = True
         '
         'Panel2
         '
@@ -350,13 +350,13 @@ Partial Class frmGraphicInterface
     Friend WithEvents picPcbIm As PictureBox
     Friend WithEvents Panel1 As Panel
     Friend WithEvents picZoomOut As PictureBox
-    Friend WithEvents Button2 As Button
+    Friend WithEvents btReturn As Button
     Friend WithEvents btZoomIn As Button
     Friend WithEvents btZoomOut As Button
     Friend WithEvents btAddSecondTestPoint As Button
     Friend WithEvents lbComponentPrompt As Label
     Friend WithEvents Panel2 As Panel
-    Friend WithEvents btTest As Button
+    Friend WithEvents btStopTest As Button
     Friend WithEvents picLCR As PictureBox
     Friend WithEvents lbTestStat As Label
     Friend WithEvents lbDUT_Tol As Label

@@ -624,7 +624,7 @@ Public Class frmGraphicInterface
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btAcceptSelection.Click
+    Private Sub btAcceptSelection_Click(sender As Object, e As EventArgs) Handles btAcceptSelection.Click
         If editMode = 0 Then Exit Sub
         ' newOutline is set by the first drag in edit mode. Re-accepting the first test point
         ' clears the second one.
@@ -642,7 +642,7 @@ Public Class frmGraphicInterface
     Private Sub picPcbIm_MouseHover(sender As Object, e As EventArgs) Handles picPcbIm.MouseHover
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub btReturn_Click(sender As Object, e As EventArgs) Handles btReturn.Click
         ComponentTestForm.WindowState = FormWindowState.Normal
         ComponentTestForm.Focus()
         ComponentTestForm.Select()
@@ -836,7 +836,7 @@ Public Class frmGraphicInterface
         lbTestStat.Text = s
     End Sub
 
-    Private Sub btTest_Click(sender As Object, e As EventArgs) Handles btTest.Click
+    Private Sub btStopTest_Click(sender As Object, e As EventArgs) Handles btStopTest.Click
         btPauseTest.Text = "Pause MI Test"
         ' Pause is cleared before the stop flag is raised.
         ComponentTestForm.pauseMITest(False)

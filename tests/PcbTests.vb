@@ -81,7 +81,7 @@ Public Class PcbTests
         pcb.btZoomIn.PerformClick()
         Assert.AreEqual(2400, pcb.picPcbIm.Width, "zoom starts again from 1")
         Dialogs.Answer(profile)
-        form.ButtonImportMIConfigs.PerformClick()
+        form.btOpenProfile.PerformClick()
         Assert.AreEqual(0, pcb.FindReference("R1"))
         Assert.AreEqual(New Rectangle(20, 30, 40, 25), Points().componentAreaRect(0))
 
@@ -116,7 +116,7 @@ Public Class PcbTests
         form.cbMIRUnit.SelectedIndex = 2
         form.btSaveComponent.PerformClick()
         Meter.Put("OPEN")
-        Dim clicks As New Queue(Of Button)({pcb.btPauseTest, pcb.btPauseTest, pcb.btTest})
+        Dim clicks As New Queue(Of Button)({pcb.btPauseTest, pcb.btPauseTest, pcb.btStopTest})
         Dim person As New Timer With {.Interval = 700}
         Dim paused As String = Nothing
         AddHandler person.Tick, Sub()
@@ -129,7 +129,7 @@ Public Class PcbTests
         Assert.AreEqual("Resume", paused)
         Assert.AreEqual("Abort MI test", pcb.lbTestStat.Text)
         Assert.AreEqual("Pause", form.btPause.Text)
-        pcb.Button2.PerformClick()
+        pcb.btReturn.PerformClick()
         Assert.AreEqual(FormWindowState.Normal, form.WindowState)
     End Sub
 End Class

@@ -83,7 +83,7 @@ Public Class ProfileTests
         Assert.IsFalse(form.btDeleteItem.Enabled)
 
         Dialogs.Answer(profile)
-        form.ButtonImportMIConfigs.PerformClick()
+        form.btOpenProfile.PerformClick()
         table = CType(form.ComponentGridView.DataSource, DataTable)
         Assert.AreEqual(2, form.ComponentGridView.Rows.Count)
         Assert.AreEqual("C1", table.Rows(1)(1))
@@ -114,7 +114,7 @@ Public Class ProfileTests
         form.btMIPrevComp.PerformClick()
         PartsInTurn(table, {"R 4.8k", "C 120n"})
         Dialogs.Answer()
-        form.Button2.PerformClick()
+        form.btTestAllComponents.PerformClick()
         Assert.AreEqual("PASS", table.Rows(0)(0))
         Assert.AreEqual("FAIL", table.Rows(1)(0))
         Assert.AreEqual(4800.0F, table.Rows(0)(10))
@@ -124,7 +124,7 @@ Public Class ProfileTests
 
         Dim csv As String = Path.Combine(folder, "results.csv")
         Dialogs.Answer(csv)
-        form.btNewItem.PerformClick()
+        form.btMIExport.PerformClick()
         Dim lines() As String = File.ReadAllLines(csv)
         StringAssert.StartsWith("Pass/Fail,Comp.Des.,Ref.R(oHm)", lines(0))
         StringAssert.StartsWith("PASS,R1,4700", lines(1))
@@ -153,8 +153,8 @@ Public Class ProfileTests
     <Test>
     Public Sub EmptyProfileHasNothingToTestOrExport()
         Dialogs.Answer()
-        form.btNewItem.Enabled = True
-        form.btNewItem.PerformClick()
+        form.btMIExport.Enabled = True
+        form.btMIExport.PerformClick()
         Assert.Contains("No data to export.", Dialogs.Messages)
     End Sub
 End Class
