@@ -30,7 +30,7 @@ Partial Public Class ComponentTestForm
             End If
             ' Cleared before every read so that a failed or partial read cannot carry the previous
             ' sample into the table.
-            _measurementMode = Nothing
+            _circuitMode = Nothing
             m_freq = Nothing
             _resistance = Nothing
             _inductance = Nothing
@@ -47,7 +47,7 @@ Partial Public Class ComponentTestForm
             m_unit = Nothing
             m_passed = Nothing
 
-            If _lcrInterface.GetSortValues(Me.cbMeasurementType.SelectedIndex, m_ref_value, m_ref_unit, getTolerance(), getConTh(), m_freq, _measurementMode, _resistance, _inductance, _capacitance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_value, m_unit, m_passed) Then
+            If _lcrInterface.GetSortValues(Me.cbMeasurementType.SelectedIndex, m_ref_value, m_ref_unit, getTolerance(), getConTh(), m_freq, _circuitMode, _resistance, _inductance, _capacitance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_value, m_unit, m_passed) Then
                 Me.showResult(m_value & " " & m_unit)
                 ' The filter history moves along on every read, failed or not. A failed read
                 ' pushes 0, because m_value was reset above.
@@ -79,7 +79,7 @@ Partial Public Class ComponentTestForm
                             _parallelResistance = Nothing
                             _dissipation = Nothing
                             _qualityFactor = Nothing
-                            _measurementMode = Nothing
+                            _circuitMode = Nothing
 
                             m_theta = Nothing
                         ElseIf cbPrimary.SelectedIndex = 2 Then
@@ -99,7 +99,7 @@ Partial Public Class ComponentTestForm
                             _parallelResistance = Nothing
                             _dissipation = Nothing
                             _qualityFactor = Nothing
-                            _measurementMode = Nothing
+                            _circuitMode = Nothing
                             m_freq = Nothing
                             m_ref_tol = Nothing
                             m_ref_value = 20
@@ -122,7 +122,7 @@ Partial Public Class ComponentTestForm
                         ' Values are matched to columns by position, and export renames columns 5,
                         ' 8, 9 and 10 by index. This order must follow the sort table's column
                         ' order. Voltage is the 17th value.
-                        m_sort_dataTable.Rows.Add(Now, Me.getDUT, Me.getMode, m_freq, _measurementMode, _resistance, _inductance, _capacitance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, ref_value, ref_tol, m_passed, voltage)
+                        m_sort_dataTable.Rows.Add(Now, Me.getDUT, Me.getMode, m_freq, _circuitMode, _resistance, _inductance, _capacitance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, ref_value, ref_tol, m_passed, voltage)
                     End If
                 End If
 
@@ -245,7 +245,7 @@ Partial Public Class ComponentTestForm
                     ' The reference cell is the raw number joined to its unit, and the tolerance
                     ' cell is empty. No voltage value is given, so that column gets no value in
                     ' this row.
-                    m_sort_dataTable.Rows.Add(Now, Me.getDUT, Me.getMode, m_freq, _measurementMode, _resistance, _inductance, _capacitance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, CStr(m_ref_value) & m_ref_unit, "", m_passed)
+                    m_sort_dataTable.Rows.Add(Now, Me.getDUT, Me.getMode, m_freq, _circuitMode, _resistance, _inductance, _capacitance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, CStr(m_ref_value) & m_ref_unit, "", m_passed)
 
 
                 Else

@@ -25,7 +25,7 @@ Partial Public Class ComponentTestForm
                                         m_ref_value,
                                         m_ref_unit, getTolerance(), getConTh(),
                                         m_freq,
-                                        _measurementMode,
+                                        _circuitMode,
                                         _resistance,
                                         _inductance,
                                         _capacitance,

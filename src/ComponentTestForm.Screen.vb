@@ -13,23 +13,23 @@ Partial Public Class ComponentTestForm
         Dim Cval As String                  ' C val string
         Dim Cxy As String                   ' Circuit mode string
         Dim FreqStr As String               ' Frequency string
-        Dim GUI_ReturnStr As String = Nothing ' GUI return string
+        Dim Freq_text As String = Nothing   ' Measured frequency text
         Dim Fstr As String                  ' Secondary value label
         Dim Tstr As String                  ' Secondary value unit
-        Dim Rstr As String                  ' Log string
+        Dim Circuit_text As String          ' Circuit mode text
         Dim d_val As Single                 ' Secondary value
-        Dim ESR_val As Single               '
-        Dim L_val As Single                 '
+        Dim R_val As Single                 ' R value
+        Dim L_val As Single                 ' L value
         Dim C_val As Single                 ' C value
-        Dim Z_abs_val As Single             '
-        Dim Theta_val As Single             '
-        Dim R_val As Single                 '
+        Dim Z_val As Single                 ' Z value
+        Dim Rs_val As Single                ' Rs value
+        Dim Rp_val As Single                ' Rp value
         Dim Dissip_val As Single            '
         Dim Q_val As Single                 '
-        Dim X_val As Single                 '
-        Dim B_val As Single                 '
-        Dim G_val As Single                 '
-        Dim cap_val As Single               ' C no c/b compensantion
+        Dim Theta_val As Single             ' Phase angle
+        Dim ESR_val As Single               ' ESR value
+        Dim DCR_val As Single               ' DCR value
+        Dim Primary_val As Single           ' Primary value
         Dim Range_text As String            'Component value multiplier text
         Dim cs As String                    ' Component symbol
         Dim sScore As String                ' 
@@ -80,10 +80,10 @@ Partial Public Class ComponentTestForm
                 ' measurement or the footer.
                 Return
             End If
-            _lcrInterface.GetLogValues(0, GUI_ReturnStr, Rstr, L_val, C_val, Theta_val, X_val, ESR_val, R_val, Dissip_val, Q_val, Z_abs_val, B_val, G_val, cap_val, Range_text)
+            _lcrInterface.GetLogValues(0, Freq_text, Circuit_text, R_val, L_val, C_val, Z_val, Rs_val, Rp_val, Dissip_val, Q_val, Theta_val, ESR_val, DCR_val, Primary_val, Range_text)
             ' fm is the number scaled and drawn as the main value in every mode, and the
             ' record-mode statistics are built from it.
-            fm = cap_val
+            fm = Primary_val
 
             ' Clear Screen 
             '-------------
@@ -140,17 +140,17 @@ Partial Public Class ComponentTestForm
                                         ' Resistance is scaled to milliohms so the prefix loop
                                         ' below starts at mΩ. For example, 4.7 becomes 4700, one
                                         ' division gives 4.7 with pf 1, and the text is "4.7 Ω".
-                                        d_val = ESR_val * 1000
+                                        d_val = Rs_val * 1000
                                     Else
                                         Fstr = "Rp= "
-                                        d_val = R_val * 1000
+                                        d_val = Rp_val * 1000
                                     End If
                                 ElseIf _lcrInterface.ReadSetupCircuitType() = 1 Then
                                     Fstr = "Rs= "
-                                    d_val = ESR_val * 1000
+                                    d_val = Rs_val * 1000
                                 Else
                                     Fstr = "Rp= "
-                                    d_val = R_val * 1000
+                                    d_val = Rp_val * 1000
                                 End If
                                 pf = 0
                                 ' The loop uses a strict comparison, so exactly 1000 stays as 1000
@@ -181,22 +181,22 @@ Partial Public Class ComponentTestForm
                                 End If
                             End If
                         End If
-                        ' When the measurement type is 1, Fstr is never set here, and |Z| is drawn
+                        ' When the measurement type is 1, Fstr is never set here, and theta is drawn
                         ' below in its place.
                         If Fstr <> Nothing Then
                             a.DrawString(Fstr + ValToString(d_val) + Tstr, New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
                             sScore = Fstr + ValToString(d_val) + Tstr
                         End If
                     ElseIf _lcrInterface.ReadParamPrimaryType() = 1 Or _lcrInterface.ReadParamPrimaryType() = 4 Then
-                        ' Impedance values 
-                        a.DrawString(ComponentValueToString(Z_abs_val, 0, 4, True), New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
-                        sScore = ComponentValueToString(Z_abs_val, 0, 4, True)
+                        ' Phase angle
+                        a.DrawString(ComponentValueToString(Theta_val, 0, 4, True), New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
+                        sScore = ComponentValueToString(Theta_val, 0, 4, True)
                     End If
-                    ' In ESR mode, |Z| is written at the same position as the secondary value, and
-                    ' sScore takes the |Z| text.
+                    ' In ESR mode, theta is written at the same position as the secondary value, and
+                    ' sScore takes the theta text.
                     If _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_ESR Then   ' ESR
-                        a.DrawString(ComponentValueToString(Z_abs_val, 0, 4, True), New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
-                        sScore = ComponentValueToString(Z_abs_val, 0, 4, True)
+                        a.DrawString(ComponentValueToString(Theta_val, 0, 4, True), New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
+                        sScore = ComponentValueToString(Theta_val, 0, 4, True)
                     End If
                 ElseIf _lcrInterface.ReadSetupMeasurementType() = MSMS_MEASUREMENT_TYPE_SORTING Then   'Sorting
                     '------------------------------
@@ -284,7 +284,7 @@ Partial Public Class ComponentTestForm
                 ' Frequency
                 If _lcrInterface.ReadSetupMeasurementType() <> MSMS_MEASUREMENT_TYPE_DCR Then
                     ' Index 0 is automatic and 1 to 5 are manual. Only the AF/MF label comes from
-                    ' the index; the frequency text itself is GUI_ReturnStr from the log, drawn
+                    ' the index; the frequency text itself is Freq_text from the log, drawn
                     ' just to its right.
                     Select Case _lcrInterface.ReadSetupTestFrequency()
                         Case 0
@@ -301,9 +301,9 @@ Partial Public Class ComponentTestForm
                             ModeStr = "MF= "
                     End Select
                     ' FreqStr is passed only to the visual profile screen.
-                    FreqStr = ModeStr + "  " + GUI_ReturnStr
+                    FreqStr = ModeStr + "  " + Freq_text
                     a.DrawString(ModeStr, New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(10, 10))
-                    a.DrawString(GUI_ReturnStr, New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(54, 10))
+                    a.DrawString(Freq_text, New Font("Calibri", 18, FontStyle.Regular), Brushes.LightYellow, New PointF(54, 10))
                 End If
                 ' Main Value            just a text - "C" "V" "R" ...
                 ' Cval Value            main value expession as string C=109.89sgh...

@@ -433,7 +433,7 @@ Partial Public Class ComponentTestForm
                 Return -1
             End If
             'clear previous data
-            _measurementMode = Nothing
+            _circuitMode = Nothing
             m_freq = Nothing
             _resistance = Nothing
             _inductance = Nothing
@@ -448,7 +448,7 @@ Partial Public Class ComponentTestForm
             m_dcr = Nothing
             m_value = 0.0
             m_unit = Nothing
-            res = _lcrInterface.GetLogValues(cbMeasurementType.SelectedIndex, m_freq, _measurementMode, _resistance, _inductance, _capacitance, _impedance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_esr, m_dcr, m_value, m_unit)
+            res = _lcrInterface.GetLogValues(cbMeasurementType.SelectedIndex, m_freq, _circuitMode, _resistance, _inductance, _capacitance, _impedance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_esr, m_dcr, m_value, m_unit)
             If res = False Then
                 showResult("")
                 ' The filter history shifts even when the read fails. m_value then still holds the
@@ -466,7 +466,7 @@ Partial Public Class ComponentTestForm
                     ' A DCR measurement blanks every value except DCR before the row is
                     ' written.
                     If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_DCR Then
-                        _measurementMode = Nothing
+                        _circuitMode = Nothing
                         m_freq = Nothing
                         _resistance = Nothing
                         _inductance = Nothing
@@ -487,7 +487,7 @@ Partial Public Class ComponentTestForm
                         ' Each primary type keeps only its own columns. Type 4, for example, drops
                         ' R, L, C, Rs, Rp, D and the circuit mode.
                         If _lcrInterface.Parameters_PrimaryType() = 1 Then
-                            _measurementMode = Nothing
+                            _circuitMode = Nothing
                             _seriesResistance = Nothing
                             _parallelResistance = Nothing
                             _dissipation = Nothing
@@ -500,7 +500,7 @@ Partial Public Class ComponentTestForm
                             m_theta = Nothing
                             _qualityFactor = Nothing
                         ElseIf _lcrInterface.Parameters_PrimaryType() = 4 Then
-                            _measurementMode = Nothing
+                            _circuitMode = Nothing
                             _parallelResistance = Nothing
                             _seriesResistance = Nothing
                             _dissipation = Nothing
@@ -510,7 +510,7 @@ Partial Public Class ComponentTestForm
                         End If
                     End If
                     If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_ESR Then
-                        _measurementMode = Nothing
+                        _circuitMode = Nothing
                         _seriesResistance = Nothing
                         _parallelResistance = Nothing
                         _dissipation = Nothing
@@ -532,7 +532,7 @@ Partial Public Class ComponentTestForm
                     ' has a DateTime Time column and no Z column, so this argument list does not
                     ' fit it.
                     m_log_dataTable.Rows.Add(Date.Now, getDUT(), getMode(), m_freq,
-                                             _measurementMode, _resistance, _inductance, _capacitance, _impedance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_esr, m_dcr, set_v_string)
+                                             _circuitMode, _resistance, _inductance, _capacitance, _impedance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_esr, m_dcr, set_v_string)
 
                     Return True
                 Else
@@ -559,7 +559,7 @@ Partial Public Class ComponentTestForm
                 Return
             End If
             'clear previous data
-            _measurementMode = Nothing
+            _circuitMode = Nothing
             m_freq = Nothing
             _resistance = Nothing
             _inductance = Nothing
@@ -574,7 +574,7 @@ Partial Public Class ComponentTestForm
             m_dcr = Nothing
             m_value = 0.0
             m_unit = Nothing
-            If _lcrInterface.GetLogValues(cbMeasurementType.SelectedIndex, m_freq, _measurementMode, _resistance, _inductance, _capacitance, _impedance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_esr, m_dcr, m_value, m_unit) = False Then
+            If _lcrInterface.GetLogValues(cbMeasurementType.SelectedIndex, m_freq, _circuitMode, _resistance, _inductance, _capacitance, _impedance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_esr, m_dcr, m_value, m_unit) = False Then
                 showResult("")
                 m_filter_value1 = m_filter_value2
                 m_filter_value2 = m_value
@@ -587,7 +587,7 @@ Partial Public Class ComponentTestForm
                     If filter(m_value) = True Then
 
                         If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_DCR Then
-                            _measurementMode = Nothing
+                            _circuitMode = Nothing
                             m_freq = Nothing
                             _resistance = Nothing
                             _inductance = Nothing
@@ -605,7 +605,7 @@ Partial Public Class ComponentTestForm
                                 Return
                             End If
                             If _lcrInterface.Parameters_PrimaryType() = 1 Then
-                                _measurementMode = Nothing
+                                _circuitMode = Nothing
                                 _seriesResistance = Nothing
                                 _parallelResistance = Nothing
                                 _dissipation = Nothing
@@ -618,7 +618,7 @@ Partial Public Class ComponentTestForm
                                 m_theta = Nothing
                                 _qualityFactor = Nothing
                             ElseIf _lcrInterface.Parameters_PrimaryType() = 4 Then
-                                _measurementMode = Nothing
+                                _circuitMode = Nothing
                                 _parallelResistance = Nothing
                                 _seriesResistance = Nothing
                                 _dissipation = Nothing
@@ -628,7 +628,7 @@ Partial Public Class ComponentTestForm
                             End If
                         End If
                         If _lcrInterface.GetMeasurementSetup(MSM_SETUP_MEASUREMENT_TYPE) = MSMS_MEASUREMENT_TYPE_ESR Then
-                            _measurementMode = Nothing
+                            _circuitMode = Nothing
                             _seriesResistance = Nothing
                             _parallelResistance = Nothing
                             _dissipation = Nothing
@@ -645,7 +645,7 @@ Partial Public Class ComponentTestForm
                                 set_v_string = "0.2 Vrms"
                         End Select
                         m_log_dataTable.Rows.Add(Date.Now, getDUT(), getMode(), m_freq,
-                                             _measurementMode, _resistance, _inductance, _capacitance, _impedance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_esr, m_dcr, set_v_string)
+                                             _circuitMode, _resistance, _inductance, _capacitance, _impedance, _seriesResistance, _parallelResistance, _dissipation, _qualityFactor, m_theta, m_esr, m_dcr, set_v_string)
                     End If
                 End If
             End If

@@ -83,7 +83,7 @@ Partial Public Class ComponentTestForm
     ''' <summary>
     ''' Both names are String; the frequency is held as text, not as a number.
     ''' </summary>
-    Private _measurementMode, m_freq As String ' Circuit mode and test frequency
+    Private _circuitMode, m_freq As String ' Circuit mode and test frequency
     ''' <summary>
     ''' Nullable so that a quantity with no reading can hold Nothing, kept apart from a real reading
     ''' of 0. All eight names share this type because one As clause covers the whole list.
