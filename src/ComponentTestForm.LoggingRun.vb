@@ -685,8 +685,7 @@ Partial Public Class ComponentTestForm
         _lcrInterface.MSMSetup_SetCircuitType(0)
         _lcrInterface.GUI_SyncWith_LCR()
         ' Sends the primary type again from the combo's current index after the sync.
-        Dim primaryType As UInt32 = Me.cbPrimary.SelectedIndex
-        _lcrInterface.MSMSetup_SetPrimaryType(primaryType)
+        _lcrInterface.MSMSetup_SetPrimaryType(Me.cbPrimary.SelectedIndex)
         Me.isUpdateLCR = True
         Me.cbMeasurementType.Enabled = True
         Me.TabControlSettings.TabPages(3).Enabled = True

@@ -482,8 +482,7 @@ Partial Public Class ComponentTestForm
         If STARTED = True Then
             Try
                 ' Unlike the other setup handlers, the primary type is sent before WaitTimerBusy.
-                Dim i As UInteger = cbPrimary.SelectedIndex
-                _lcrInterface.MSMSetup_SetPrimaryType(i)
+                _lcrInterface.MSMSetup_SetPrimaryType(cbPrimary.SelectedIndex)
                 WaitTimerBusy()
 
                 ' In sorting mode every primary change resets the tolerance to index 1, on the
@@ -505,10 +504,9 @@ Partial Public Class ComponentTestForm
         If STARTED = True Then
             WaitTimerBusy()
             Try
-                Dim i As UInteger = cbSecondary.SelectedIndex
                 ' Only the secondary colour follows the call's result: WindowText when it returns
                 ' False, highlight when it returns True or throws.
-                If _lcrInterface.MSMSetup_SetSecondaryType(i) = False Then
+                If _lcrInterface.MSMSetup_SetSecondaryType(cbSecondary.SelectedIndex) = False Then
                     cbSecondary.ForeColor = SystemColors.WindowText
                 Else
                     cbSecondary.ForeColor = SystemColors.MenuHighlight
@@ -526,8 +524,7 @@ Partial Public Class ComponentTestForm
         If STARTED = True Then
             WaitTimerBusy()
             Try
-                Dim i As UInteger = cbFreq.SelectedIndex
-                _lcrInterface.MSMSetup_SetTestFrequency(i)
+                _lcrInterface.MSMSetup_SetTestFrequency(cbFreq.SelectedIndex)
                 ' The highlight colour is set whether the call succeeds or throws, so it does not
                 ' show success. The same holds for the voltage, phase, continuity, circuit and
                 ' tolerance handlers.
@@ -545,8 +542,7 @@ Partial Public Class ComponentTestForm
         If STARTED = True Then
             WaitTimerBusy()
             Try
-                Dim i As UInteger = cbVoltage.SelectedIndex
-                _lcrInterface.MSMSetup_SetTestVoltage(i)
+                _lcrInterface.MSMSetup_SetTestVoltage(cbVoltage.SelectedIndex)
                 cbVoltage.ForeColor = SystemColors.MenuHighlight
 
             Catch ex As Exception
@@ -561,8 +557,7 @@ Partial Public Class ComponentTestForm
         If STARTED = True Then
             WaitTimerBusy()
             Try
-                Dim i As UInteger = cbPhaseAngle.SelectedIndex
-                _lcrInterface.MSMSetup_SetPhaseAngle(i)
+                _lcrInterface.MSMSetup_SetPhaseAngle(cbPhaseAngle.SelectedIndex)
                 cbPhaseAngle.ForeColor = SystemColors.MenuHighlight
 
             Catch ex As Exception
@@ -577,8 +572,7 @@ Partial Public Class ComponentTestForm
         If STARTED = True Then
             WaitTimerBusy()
             Try
-                Dim i As UInteger = cbContinuityThreshold.SelectedIndex
-                _lcrInterface.MSMSetup_SetContinuity(i)
+                _lcrInterface.MSMSetup_SetContinuity(cbContinuityThreshold.SelectedIndex)
                 cbContinuityThreshold.ForeColor = SystemColors.MenuHighlight
 
             Catch ex As Exception
@@ -593,8 +587,7 @@ Partial Public Class ComponentTestForm
         If STARTED = True Then
             WaitTimerBusy()
             Try
-                Dim i As UInteger = cbCircuit.SelectedIndex
-                _lcrInterface.MSMSetup_SetCircuitType(i)
+                _lcrInterface.MSMSetup_SetCircuitType(cbCircuit.SelectedIndex)
                 cbCircuit.ForeColor = SystemColors.MenuHighlight
 
             Catch ex As Exception
@@ -609,8 +602,7 @@ Partial Public Class ComponentTestForm
         If STARTED = True Then
             WaitTimerBusy()
             Try
-                Dim i As UInteger = cbTolerance.SelectedIndex
-                _lcrInterface.MSMSetup_SetTolerance(i)
+                _lcrInterface.MSMSetup_SetTolerance(cbTolerance.SelectedIndex)
                 cbTolerance.ForeColor = SystemColors.MenuHighlight
 
             Catch ex As Exception
@@ -761,28 +753,22 @@ Partial Public Class ComponentTestForm
     ''' </summary>
     Private Sub cbDisplayMode_SelectedIndexChanged(sender As Object, e As EventArgs) _
             Handles cbDisplayMode.SelectedIndexChanged
-        Dim i As UInteger
-        i = cbDisplayMode.SelectedIndex
-        _lcrInterface.SYSInfo_SetDisplayMode(i)
+        _lcrInterface.SYSInfo_SetDisplayMode(cbDisplayMode.SelectedIndex)
         Call Retr()
         SaveMySettings()
     End Sub
 
     Private Sub cbContrast_SelectedIndexChanged(sender As Object, e As EventArgs) _
             Handles cbContrast.SelectedIndexChanged
-        Dim i As UInteger
         ' Combo index 0 maps to device contrast 2. For example, index 3 sends 5.
-        i = CUInt(2 + cbContrast.SelectedIndex)
-        _lcrInterface.SYSInfo_SetDisplayContrast(i)
+        _lcrInterface.SYSInfo_SetDisplayContrast(2 + cbContrast.SelectedIndex)
         Call Retr()
         SaveMySettings()
     End Sub
 
     Private Sub cbSound_SelectedIndexChanged(sender As Object, e As EventArgs) _
             Handles cbSound.SelectedIndexChanged
-        Dim i As UInteger
-        i = cbSound.SelectedIndex
-        _lcrInterface.SYSInfo_SetSound(i)
+        _lcrInterface.SYSInfo_SetSound(cbSound.SelectedIndex)
         Call Retr()
         SaveMySettings()
     End Sub
@@ -793,9 +779,7 @@ Partial Public Class ComponentTestForm
     ''' </summary>
     Private Sub cbTimeout_SelectedIndexChanged(sender As Object, e As EventArgs) _
             Handles cbTimeout.SelectedIndexChanged
-        Dim i As UInteger
-        i = cbTimeout.SelectedIndex
-        _lcrInterface.SYSInfo_SetTimeout(i)
+        _lcrInterface.SYSInfo_SetTimeout(cbTimeout.SelectedIndex)
         _lcrInterface.MSMSetup_Refr()
     End Sub
 

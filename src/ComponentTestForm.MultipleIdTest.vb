@@ -436,11 +436,7 @@ FINISH_TEST:
     ''' Always returns False; indx is not used.
     ''' </summary>
     Private Function SetMeasurementParameters(indx As Integer) As Boolean
-        Dim ret As Boolean
-
-        ret = False
-
-        Return ret
+        Return False
 
     End Function
 

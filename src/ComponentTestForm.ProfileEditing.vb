@@ -233,10 +233,7 @@ Partial Public Class ComponentTestForm
         txbMIInputC.Text = ""
         txbMIInputC.Enabled = True
 
-        Dim dataX As Single
-        dataX = 0.0
-
-        MID_ADD(txbMIComponent.Text, cbMIPrimary.SelectedItem, cbMIFreq.SelectedItem, cbMITolerance.SelectedItem, dataX)
+        MID_ADD(txbMIComponent.Text, cbMIPrimary.SelectedItem, cbMIFreq.SelectedItem, cbMITolerance.SelectedItem, 0)
         ComponentGridView.DataSource = m_mid_dataTable
 
     End Sub

@@ -103,8 +103,7 @@ Partial Public Class ComponentTestForm
             cbMILUnit.SelectedIndex = 0
             cbMICUnit.SelectedIndex = 0
             ' A SelectedIndex of -1 cannot convert to UInt32, and the overflow is caught below.
-            Dim u As UInt32 = cbSound.SelectedIndex
-            _lcrInterface.SYSInfo_SetSound(u)
+            _lcrInterface.SYSInfo_SetSound(cbSound.SelectedIndex)
         Catch ex As Exception
             MyMsg(ex.Message)
 
@@ -225,8 +224,6 @@ Partial Public Class ComponentTestForm
             cbMIRUnit.SelectedIndex = 0
             cbMILUnit.SelectedIndex = 0
             cbMICUnit.SelectedIndex = 0
-            Dim u As UInt32 = cbSound.SelectedIndex
-
             txbInputR.Text = "1"
             txbInputL.Text = "1"
             txbInputC.Text = "1"

@@ -120,8 +120,7 @@ Public Class LCR_INTERFACE
     End Function
 
     Public Function GetMeasurementStatus()
-        Dim ret = measurementStatus
-        Return ret
+        Return measurementStatus
     End Function
     ''' <summary>
     ''' This sets the cached status and the CIL status to the same value, so the next
@@ -143,8 +142,7 @@ Public Class LCR_INTERFACE
         ' GetMeasurementStatus reads 2 from here on until the idle or done case below replaces it,
         ' so it stays 2 while the CIL is busy or reports an unknown status.
         measurementStatus = 2
-        Dim temp = CIL_measurement_status
-        Select Case (temp)
+        Select Case (CIL_measurement_status)
 
             Case 4  'LCR_CIL_MSM_ST_CONFIG
                 ret = False
@@ -386,13 +384,7 @@ Public Class LCR_INTERFACE
 
     Public Function GUI_UpdateCal() As Boolean
 
-        Dim b As Boolean = False
-
-        If (cil.WriteCalibrationConfigToLCR() = True) Then
-            b = True
-        End If
-
-        Return b
+        Return cil.WriteCalibrationConfigToLCR()
 
     End Function
 
@@ -401,13 +393,7 @@ Public Class LCR_INTERFACE
 
     Public Function LCR_UpdateCal() As Boolean
 
-        Dim b As Boolean = False
-
-        If (cil.ReadCalibrationConfigFromLCR() = True) Then
-            b = True
-        End If
-
-        Return b
+        Return cil.ReadCalibrationConfigFromLCR()
 
     End Function
 
@@ -427,13 +413,10 @@ Public Class LCR_INTERFACE
 
     Public Function LCR_SyncWith_GUI() As Boolean
 
-        Dim b As Boolean = False
-
         ' Both reads ignore their results, so this always reports success.
         cil.ReadMeasurementParametersFromLCR()
         cil.ReadSysteminformationFromLCR()
-        b = True
-        Return b
+        Return True
     End Function
 
     '******************************************************************************************
@@ -817,10 +800,7 @@ Public Class LCR_INTERFACE
     Public Function GetSortValue(ByVal arg As Integer, ByRef val As Single) As Boolean
 
         ' No value is read and val is left unchanged; the call always returns True.
-        Dim b As Boolean = False
-
-        b = True
-        Return b
+        Return True
 
     End Function
     ''' <summary>
@@ -828,35 +808,30 @@ Public Class LCR_INTERFACE
     ''' </summary>
     Public Function SetSortValue(ByVal arg As Integer, ByVal val As Single) As Boolean
 
-        Dim b As Boolean = False
-
         Select Case arg
 
             Case 0  'R
 
                 If (SetValue(SET_SORT_R, val, 2) = False) Then
-                    Return b
+                    Return False
                 End If
                 Exit Select
 
             Case 1  'L
 
                 If (SetValue(SET_SORT_L, val, 2) = False) Then
-                    Return b
+                    Return False
                 End If
 
             Case 2  'C
 
                 If (SetValue(SET_SORT_C, val, 2) = False) Then
-                    Return b
+                    Return False
                 End If
 
         End Select
 
-        b = True
-
-
-        Return b
+        Return True
 
     End Function
 

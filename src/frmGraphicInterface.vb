@@ -469,13 +469,11 @@ Public Class frmGraphicInterface
     End Sub
 
     Private Sub DrawReference(img As Image, rect As Rectangle, ref As String, col As Color)
-        Dim b As New SolidBrush(col)
         Dim font As New Font("Calibri", 18, FontStyle.Bold)
         Dim g As Graphics = Graphics.FromImage(img)
         g.DrawString(ref, font, Brushes.White, New PointF((rect.X + 4), (rect.Y + 4)))
         g.Dispose()
         font.Dispose()
-        b.Dispose()
     End Sub
 
     Private Sub DrawFilledRect(img As Image, rect As Rectangle, col As Color)
@@ -505,7 +503,6 @@ Public Class frmGraphicInterface
 
     Private Sub DrawCross(img As Image, rect As Rectangle, col1 As Color, col2 As Color)
         Dim pn As New Pen(col1)
-        Dim zoomRatio As Double = CDbl((picZoomOut.Height) / (picPcbIm.Height))
         ' The centre is rounded to whole pixels, so a width of 5 puts it 2 px from the left edge.
         Dim rectCenter As Point = New Point(rect.X + rect.Width / 2, rect.Y + rect.Height / 2)
         pn.Width = 4
