@@ -40,7 +40,7 @@ Partial Class ComponentTestForm
         Me.lbLoggingCount = New System.Windows.Forms.Label()
         Me.lbDataFilter = New System.Windows.Forms.Label()
         Me.cbLoggingMode = New System.Windows.Forms.ComboBox()
-        Me.lbMultipleIDLogging = New System.Windows.Forms.Label()
+        Me.lbDUT = New System.Windows.Forms.Label()
         Me.txbDUT = New System.Windows.Forms.TextBox()
         Me.btAutoSetLogging = New System.Windows.Forms.Button()
         Me.cbMIDmode = New System.Windows.Forms.ComboBox()
@@ -82,7 +82,7 @@ Partial Class ComponentTestForm
         Me.lbTestFreq = New System.Windows.Forms.Label()
         Me.lbSecondarySetting = New System.Windows.Forms.Label()
         Me.lbPrimarySetting = New System.Windows.Forms.Label()
-        Me.lbMeasureAutoset = New System.Windows.Forms.Label()
+        Me.lbMeasurementType = New System.Windows.Forms.Label()
         Me.cbVoltage = New System.Windows.Forms.ComboBox()
         Me.cbFreq = New System.Windows.Forms.ComboBox()
         Me.cbSecondary = New System.Windows.Forms.ComboBox()
@@ -541,7 +541,7 @@ Partial Class ComponentTestForm
         Me.tlyLoggingSetup.Controls.Add(Me.lbDataFilter, 0, 5)
         Me.tlyLoggingSetup.Controls.Add(Me.nudLoggingInterval, 1, 3)
         Me.tlyLoggingSetup.Controls.Add(Me.cbLoggingMode, 1, 2)
-        Me.tlyLoggingSetup.Controls.Add(Me.lbMultipleIDLogging, 0, 6)
+        Me.tlyLoggingSetup.Controls.Add(Me.lbDUT, 0, 6)
         Me.tlyLoggingSetup.Controls.Add(Me.txbDUT, 1, 6)
         Me.tlyLoggingSetup.Controls.Add(Me.btAutoSetLogging, 1, 1)
         Me.tlyLoggingSetup.Controls.Add(Me.cbMIDmode, 2, 6)
@@ -656,19 +656,19 @@ Partial Class ComponentTestForm
         Me.cbLoggingMode.Size = New System.Drawing.Size(107, 24)
         Me.cbLoggingMode.TabIndex = 32
         '
-        'lbMultipleIDLogging
+        'lbDUT
         '
-        Me.lbMultipleIDLogging.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.lbDUT.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.lbMultipleIDLogging.AutoSize = True
-        Me.lbMultipleIDLogging.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lbMultipleIDLogging.Location = New System.Drawing.Point(0, 240)
-        Me.lbMultipleIDLogging.Margin = New System.Windows.Forms.Padding(0)
-        Me.lbMultipleIDLogging.Name = "lbMultipleIDLogging"
-        Me.lbMultipleIDLogging.Size = New System.Drawing.Size(189, 42)
-        Me.lbMultipleIDLogging.TabIndex = 5
-        Me.lbMultipleIDLogging.Text = "Component Designator"
-        Me.lbMultipleIDLogging.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lbDUT.AutoSize = True
+        Me.lbDUT.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbDUT.Location = New System.Drawing.Point(0, 240)
+        Me.lbDUT.Margin = New System.Windows.Forms.Padding(0)
+        Me.lbDUT.Name = "lbDUT"
+        Me.lbDUT.Size = New System.Drawing.Size(189, 42)
+        Me.lbDUT.TabIndex = 5
+        Me.lbDUT.Text = "Component Designator"
+        Me.lbDUT.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'txbDUT
         '
@@ -1111,7 +1111,7 @@ Partial Class ComponentTestForm
         Me.tlyMeasureSetup.Controls.Add(Me.lbTestFreq, 0, 5)
         Me.tlyMeasureSetup.Controls.Add(Me.lbSecondarySetting, 0, 4)
         Me.tlyMeasureSetup.Controls.Add(Me.lbPrimarySetting, 0, 3)
-        Me.tlyMeasureSetup.Controls.Add(Me.lbMeasureAutoset, 0, 2)
+        Me.tlyMeasureSetup.Controls.Add(Me.lbMeasurementType, 0, 2)
         Me.tlyMeasureSetup.Controls.Add(Me.cbVoltage, 1, 6)
         Me.tlyMeasureSetup.Controls.Add(Me.cbFreq, 1, 5)
         Me.tlyMeasureSetup.Controls.Add(Me.cbSecondary, 1, 4)
@@ -1245,17 +1245,17 @@ Partial Class ComponentTestForm
         Me.lbPrimarySetting.Text = "Primary Setting"
         Me.lbPrimarySetting.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'lbMeasureAutoset
+        'lbMeasurementType
         '
-        Me.lbMeasureAutoset.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.lbMeasurementType.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.lbMeasureAutoset.AutoSize = True
-        Me.lbMeasureAutoset.Location = New System.Drawing.Point(3, 52)
-        Me.lbMeasureAutoset.Name = "lbMeasureAutoset"
-        Me.lbMeasureAutoset.Size = New System.Drawing.Size(109, 26)
-        Me.lbMeasureAutoset.TabIndex = 26
-        Me.lbMeasureAutoset.Text = "Measurement Type"
-        Me.lbMeasureAutoset.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lbMeasurementType.AutoSize = True
+        Me.lbMeasurementType.Location = New System.Drawing.Point(3, 52)
+        Me.lbMeasurementType.Name = "lbMeasurementType"
+        Me.lbMeasurementType.Size = New System.Drawing.Size(109, 26)
+        Me.lbMeasurementType.TabIndex = 26
+        Me.lbMeasurementType.Text = "Measurement Type"
+        Me.lbMeasurementType.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'cbVoltage
         '

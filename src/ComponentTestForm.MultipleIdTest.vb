@@ -443,7 +443,7 @@ FINISH_TEST:
 #End Region
 
 
-    Private Sub lbMultipleIDLogging_Click(sender As Object, e As EventArgs) Handles lbMultipleIDLogging.Click
+    Private Sub lbDUT_Click(sender As Object, e As EventArgs) Handles lbDUT.Click
     End Sub
 
     Private Sub btStopTest_Click(sender As Object, e As EventArgs) Handles btStopTest.Click

@@ -27,7 +27,7 @@ Partial Class ComponentTestForm
     Friend WithEvents lbLoggingInterval As Windows.Forms.Label
     Friend WithEvents lbLoggingCount As Windows.Forms.Label
     Friend WithEvents lbDataFilter As Windows.Forms.Label
-    Friend WithEvents lbMultipleIDLogging As Windows.Forms.Label
+    Friend WithEvents lbDUT As Windows.Forms.Label
     Friend WithEvents btAutoSetLogging As Windows.Forms.Button
     Friend WithEvents tlyDUTandResult As Windows.Forms.TableLayoutPanel
     Friend WithEvents txbDUT As Windows.Forms.TextBox
@@ -44,7 +44,7 @@ Partial Class ComponentTestForm
     Friend WithEvents lbInputNewC As Windows.Forms.Label
     Friend WithEvents lbInputNewL As Windows.Forms.Label
     Friend WithEvents lbInputNewR As Windows.Forms.Label
-    Friend WithEvents lbMeasureAutoset As Windows.Forms.Label
+    Friend WithEvents lbMeasurementType As Windows.Forms.Label
     Friend WithEvents lbPrimarySetting As Windows.Forms.Label
     Friend WithEvents lbSecondarySetting As Windows.Forms.Label
     Friend WithEvents lbTestFreq As Windows.Forms.Label
