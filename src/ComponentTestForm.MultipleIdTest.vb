@@ -192,7 +192,7 @@ RestartTEST:
 
             Dim diff, trueval As Single
             Dim retSt As Integer
-            Dim todd As Integer = 200
+            Dim passesLeft As Integer = 200
             Do
                 '@@TEST    PRIMARY MEASURE
                 retSt = _lcrInterface.MakeSingleMeasurement()
@@ -248,7 +248,7 @@ RestartTEST:
                 ' 0.0106, which fails 1% and passes 5%.
                 diff = Math.Abs(1 - pval / prLCRVal)
 
-                todd -= 1
+                passesLeft -= 1
                 ' mcidTestFlag is checked between six 100 ms sleeps, which adds about 600 ms to
                 ' each measuring pass.
                 For bt As Integer = 0 To 5

@@ -523,22 +523,22 @@ Partial Public Class ComponentTestForm
         fGraphicInterface.resetTestPoints()
         If dialogResult = Windows.Forms.DialogResult.Yes Then
             Try
-                Dim imgFilePath As OpenFileDialog
-                imgFilePath = New OpenFileDialog
-                imgFilePath.Title = "Open PCB Image File"
-                imgFilePath.Filter = "Test Profile Files|*.jpg"
-                imgFilePath.FilterIndex = 1
-                imgFilePath.Multiselect = False
+                Dim imageFileDialog As OpenFileDialog
+                imageFileDialog = New OpenFileDialog
+                imageFileDialog.Title = "Open PCB Image File"
+                imageFileDialog.Filter = "Test Profile Files|*.jpg"
+                imageFileDialog.FilterIndex = 1
+                imageFileDialog.Multiselect = False
 
                 ' Call the ShowDialog method to show the dialog box.
-                Dim userClickedOK As DialogResult = imgFilePath.ShowDialog
+                Dim userClickedOK As DialogResult = imageFileDialog.ShowDialog
                 ' Cancelling the image dialog leaves the whole handler, so the table and controls
                 ' below are not reset.
                 If userClickedOK = Windows.Forms.DialogResult.Cancel Then
                     Exit Sub
                 End If
-                If (File.Exists(imgFilePath.FileName)) Then
-                    fGraphicInterface.LoadPCBImageTemplate(imgFilePath.FileName)
+                If (File.Exists(imageFileDialog.FileName)) Then
+                    fGraphicInterface.LoadPCBImageTemplate(imageFileDialog.FileName)
                     fGraphicInterface.Show()
                     btPcbImage.Enabled = True
                 End If

@@ -208,9 +208,9 @@ Partial Public Class ComponentTestForm
         Try
             If (File.Exists(currentProfileFileName)) Then
                 Using Stream = File.OpenRead(currentProfileFileName)
-                    Dim Binformatt As New BinaryFormatter
-                    Binformatt.Binder = New ProfileBinder()
-                    m_mid_dataTable = CType(Binformatt.Deserialize(Stream), DataTable)
+                    Dim formatter As New BinaryFormatter
+                    formatter.Binder = New ProfileBinder()
+                    m_mid_dataTable = CType(formatter.Deserialize(Stream), DataTable)
                     Stream.Close()
                 End Using
                 ComponentGridView.AutoGenerateColumns = True

@@ -5,10 +5,10 @@ Partial Public Class ComponentTestForm
     Inherits Form
 
     ''' <summary>
-    ''' Reinitialises the form. With m True, autosetSystem is skipped and the display mode,
-    ''' contrast, sound, speed and timeout selections keep their current values.
+    ''' Reinitialises the form. With keepSystemSettings True, autosetSystem is skipped and the
+    ''' display mode, contrast, sound, speed and timeout selections keep their current values.
     ''' </summary>
-    Private Sub Ini(m As Boolean)
+    Private Sub Ini(keepSystemSettings As Boolean)
         Try
             m_log_dataTable = New DataTable()
             m_sort_dataTable = New DataTable()
@@ -50,7 +50,7 @@ Partial Public Class ComponentTestForm
             btSaveInputL.Enabled = False
             btSaveInputC.Enabled = False
 
-            If m = False Then
+            If keepSystemSettings = False Then
                 autosetSystem()
             End If
 
@@ -87,7 +87,7 @@ Partial Public Class ComponentTestForm
             cbRUnit.SelectedIndex = 2
             cbLUnit.SelectedIndex = 1
             cbCUnit.SelectedIndex = 1
-            If m = False Then
+            If keepSystemSettings = False Then
                 cbDisplayMode.SelectedIndex = 0
                 cbContrast.SelectedIndex = 2
                 cbSound.SelectedIndex = 1
