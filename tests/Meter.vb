@@ -105,8 +105,11 @@ Public Module Dialogs
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly answers As New Queue(Of Object)
     Private WithEvents watcher As Timer
+    Private answered As Form
 
+    ' A file dialog whose last folder is gone opens the Desktop, which a new machine may lack.
     Public Sub Watch()
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         If watcher Is Nothing Then watcher = New Timer With {.Interval = 50}
         watcher.Start()
     End Sub
@@ -119,25 +122,32 @@ Public Module Dialogs
         Next
     End Sub
 
+    ' Answers the topmost form only, as a person would, and posts its click, so that a box the click
+    ' opens is answered by the next tick instead of waiting for this one to end.
     Private Sub watcher_Tick(sender As Object, e As EventArgs) Handles watcher.Tick
-        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If form.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(CStr(Field(form, "msgbox_text")))
-                Dim result As DialogResult = DialogResult.OK
-                If answers.Count > 0 AndAlso TypeOf answers.Peek() Is DialogResult Then result = CType(answers.Dequeue(), DialogResult)
-                Dim buttons() As Button = CType(Field(form, "buttons"), Button())
-                buttons.First(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = result.ToString()).PerformClick()
-            ElseIf form.GetType().Name = "DialogForm" AndAlso form.Visible Then
-                Dim path As String = If(answers.Count > 0, TryCast(answers.Dequeue(), String), Nothing)
-                If path Is Nothing Then
-                    form.DialogResult = DialogResult.Cancel
-                Else
-                    Dim controls As List(Of Control) = AllControls(form)
-                    controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                    controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save" Or b.Text.Replace("&", "") = "Open").PerformClick()
-                End If
+        Dim form As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+        If form Is Nothing OrElse form Is answered Then Return
+        Dim button As Button
+        If form.GetType().Name = "MessageBoxForm" Then
+            Messages.Add(CStr(Field(form, "msgbox_text")))
+            Dim result As DialogResult = DialogResult.OK
+            If answers.Count > 0 AndAlso TypeOf answers.Peek() Is DialogResult Then result = CType(answers.Dequeue(), DialogResult)
+            Dim buttons() As Button = CType(Field(form, "buttons"), Button())
+            button = buttons.First(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = result.ToString())
+        ElseIf form.GetType().Name = "DialogForm" Then
+            Dim path As String = If(answers.Count > 0, TryCast(answers.Dequeue(), String), Nothing)
+            If path Is Nothing Then
+                form.DialogResult = DialogResult.Cancel
+                Return
             End If
-        Next
+            Dim controls As List(Of Control) = AllControls(form)
+            controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+            button = controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save" Or b.Text.Replace("&", "") = "Open")
+        Else
+            Return
+        End If
+        answered = form
+        form.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
     End Sub
 
     Private Function AllControls(parent As Control) As List(Of Control)
