@@ -20,6 +20,7 @@ Partial Public Class ComponentTestForm
 
         Try
             MI_ClearTableSelection()
+            fGraphicInterface.isStopTest = False
             txbMIStatus.Text = "Start testing components"
             System.Threading.Thread.Sleep(500)
             ' One below the start row, because RestartTEST increments before use.
@@ -395,7 +396,7 @@ WAIT_FOR_COMPONENT_REMOVAL:
             Application.DoEvents()
 
 
-            If mcidTestFlag = False Then
+            If mcidTestFlag = False Or fGraphicInterface.isStopTest Then
 ' Both abort paths jump here, so every abort clears the selection and resets the form colour
 ' before leaving.
 FINISH_TEST:

@@ -132,4 +132,39 @@ Public Class PcbTests
         pcb.btReturn.PerformClick()
         Assert.AreEqual(FormWindowState.Normal, form.WindowState)
     End Sub
+
+    ' Stop MI Test while the run waits for the part's removal ends the run, and the next test
+    ' starts without it.
+    <Test>
+    Public Sub StopWhileWaitingForRemovalIsNotLeftOver()
+        Drag(20, 30, 40, 25)
+        pcb.btAcceptSelection.PerformClick()
+        form.txbMIComponent.Text = "R1"
+        form.txbMIInputR.Text = "4.7"
+        form.cbMIRUnit.SelectedIndex = 2
+        form.btSaveComponent.PerformClick()
+        Dim table As DataTable = CType(form.ComponentGridView.DataSource, DataTable)
+        Dim stopped As Boolean = False
+        Dim person As New Timer With {.Interval = 300}
+        AddHandler person.Tick, Sub()
+                                    If IsDBNull(table.Rows(0)(0)) Then Return
+                                    If stopped Then
+                                        Meter.Put("OPEN")
+                                    Else
+                                        stopped = True
+                                        pcb.btStopTest.PerformClick()
+                                    End If
+                                End Sub
+        person.Start()
+        Dialogs.Answer()
+        form.btTestSelectedComp.PerformClick()
+        Assert.AreEqual("PASS", table.Rows(0)(0))
+        Assert.IsEmpty(Dialogs.Messages, "the run ends at the stop")
+        form.btClearTestResults.PerformClick()
+        table = CType(form.ComponentGridView.DataSource, DataTable)
+        Meter.Put("R 10k")
+        form.btTestSelectedComp.PerformClick()
+        person.Stop()
+        Assert.AreEqual("FAIL", table.Rows(0)(0))
+    End Sub
 End Class
