@@ -40,6 +40,16 @@ Public Class PcbTests
         Mouse("OnMouseUp", MouseButtons.Left, x + width, y + height)
     End Sub
 
+    ' R1, 4.7 kOhm, with its test point on the photo.
+    Private Sub SaveR1WithATestPoint()
+        Drag(20, 30, 40, 25)
+        pcb.btAcceptSelection.PerformClick()
+        form.txbMIComponent.Text = "R1"
+        form.txbMIInputR.Text = "4.7"
+        form.cbMIRUnit.SelectedIndex = 2
+        form.btSaveComponent.PerformClick()
+    End Sub
+
     Private Function Points() As compTestPoints
         Return CType(Meter.Field(pcb, "p"), compTestPoints)
     End Function
@@ -109,12 +119,7 @@ Public Class PcbTests
 
     <Test>
     Public Sub StopPauseAndReturnFromThePcbWindow()
-        Drag(20, 30, 40, 25)
-        pcb.btAcceptSelection.PerformClick()
-        form.txbMIComponent.Text = "R1"
-        form.txbMIInputR.Text = "4.7"
-        form.cbMIRUnit.SelectedIndex = 2
-        form.btSaveComponent.PerformClick()
+        SaveR1WithATestPoint()
         Meter.Put("OPEN")
         Dim clicks As New Queue(Of Button)({pcb.btPauseTest, pcb.btPauseTest, pcb.btStopTest})
         Dim person As New Timer With {.Interval = 700}
@@ -137,12 +142,7 @@ Public Class PcbTests
     ' starts without it.
     <Test>
     Public Sub StopWhileWaitingForRemovalIsNotLeftOver()
-        Drag(20, 30, 40, 25)
-        pcb.btAcceptSelection.PerformClick()
-        form.txbMIComponent.Text = "R1"
-        form.txbMIInputR.Text = "4.7"
-        form.cbMIRUnit.SelectedIndex = 2
-        form.btSaveComponent.PerformClick()
+        SaveR1WithATestPoint()
         Dim table As DataTable = CType(form.ComponentGridView.DataSource, DataTable)
         Dim stopped As Boolean = False
         Dim person As New Timer With {.Interval = 300}
